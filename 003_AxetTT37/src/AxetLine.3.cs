@@ -1,0 +1,846 @@
+namespace AxetTT37 {
+    using System;
+    using System.Windows.Forms;
+    
+    
+    public partial class AxetLine : AxHost {
+        
+        /// <summary>
+        /// Every wrapper in this class follows one pattern. It throws InvalidActiveXStateException
+        /// when the control's interface is not attached, for example before the handle exists or
+        /// after the control is disposed, and otherwise returns exactly what the control returns.
+        /// The string passed to the exception names the method, so it must stay in step with the
+        /// method name if either is renamed.
+        /// </summary>
+        public virtual bool CallTransfer() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallTransfer", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            // The control reports success or failure through this return value rather than by
+            // throwing, so callers need to check it.
+            bool returnValue = this.ocx.CallTransfer();
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// As with CallTransfer, a false result comes from the control, not from this wrapper. The
+        /// wrapper fails only by throwing when no control is attached.
+        /// </summary>
+        public virtual bool CallUnhold() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallUnhold", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallUnhold();
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// The call details are not returned here. This returns only the control's boolean result.
+        /// </summary>
+        public virtual bool CallGetInfo() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallGetInfo", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallGetInfo();
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// The time flag and the text are passed to the control unchanged. This wrapper does no
+        /// formatting, null handling or length checking of its own.
+        /// </summary>
+        public virtual bool TeleScopeLogAdd(bool time, string newStr) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogAdd", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogAdd(time, newStr);
+            return returnValue;
+        }
+        
+        public virtual bool TeleScopeLogClear() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogClear", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogClear();
+            return returnValue;
+        }
+        
+        public virtual bool TeleScopeLogCopy() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogCopy", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogCopy();
+            return returnValue;
+        }
+        
+        public virtual bool TeleScopeLogPrint() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogPrint", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogPrint();
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// The string is handed to the control as given. Any empty or null value is the control's
+        /// to accept or reject.
+        /// </summary>
+        public virtual bool TeleScopeLogUpdate(string newStr) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogUpdate", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogUpdate(newStr);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// All the LogProperties wrappers take the same three strings: a title, a parent property
+        /// name and an indent. They pass them unchanged to the matching control method and return
+        /// its boolean result.
+        /// </summary>
+        public virtual bool TeleScopeLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// This follows the same three-string shape and pass-through behaviour as
+        /// TeleScopeLogProperties above.
+        /// </summary>
+        public virtual bool TeleScopeLogLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("TeleScopeLogLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.TeleScopeLogLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool AboutLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("AboutLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.AboutLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool AddressLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("AddressLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.AddressLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool AddressCapabilitiesLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("AddressCapabilitiesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.AddressCapabilitiesLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool AddressForwardLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("AddressForwardLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.AddressForwardLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool AddressForwardParametersLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("AddressForwardParametersLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.AddressForwardParametersLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallCalledIDLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallCalledIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallCalledIDLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallCallerIDLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallCallerIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallCallerIDLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallConnectedIDLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallConnectedIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallConnectedIDLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallGatherDigitsLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallGatherDigitsLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallGatherDigitsLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallMonitorDigitsLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallMonitorDigitsLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallMonitorDigitsLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallMonitorMediaModesLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallMonitorMediaModesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallMonitorMediaModesLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallMonitorSilenceLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallMonitorSilenceLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallMonitorSilenceLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallParametersLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallParametersLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallParametersLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallRedirectingIDLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallRedirectingIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallRedirectingIDLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CallRedirectionIDLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CallRedirectionIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CallRedirectionIDLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool CommLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("CommLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.CommLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool ConferenceLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("ConferenceLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.ConferenceLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool ConferenceParametersLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("ConferenceParametersLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.ConferenceParametersLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool DeviceLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("DeviceLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.DeviceLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool DeviceCapabilitiesLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("DeviceCapabilitiesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.DeviceCapabilitiesLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool DeviceMediaModesLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("DeviceMediaModesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.DeviceMediaModesLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        public virtual bool ErrorLogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("ErrorLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.ErrorLogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// This is the general form of the LogProperties family, with the same parameters and the
+        /// same boolean result as the specific variants.
+        /// </summary>
+        public virtual bool LogProperties(string title, string parentProp, string indent) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("LogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.LogProperties(title, parentProp, indent);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// This takes no arguments. Any location choice is left to the control, and only its
+        /// success flag comes back.
+        /// </summary>
+        public virtual bool SetLocation() {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("SetLocation", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            bool returnValue = this.ocx.SetLocation();
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// The integer result is the control's own return code, not a boolean. The address, call
+        /// handle and parameter string are passed through without any checks.
+        /// </summary>
+        public virtual int DevSpecificString(int addressID, int callHandle, string sParams) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("DevSpecificString", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            int returnValue = this.ocx.DevSpecificString(addressID, callHandle, sParams);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// As with DevSpecificString, the integer result and the meaning of the feature value
+        /// belong to the control.
+        /// </summary>
+        public virtual int DevSpecificFeatureString(int feature, string sParams) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("DevSpecificFeatureString", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            int returnValue = this.ocx.DevSpecificFeatureString(feature, sParams);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// This returns nothing, so success cannot be observed here. Only the no-control case is
+        /// reported, and that is reported by throwing.
+        /// </summary>
+        public virtual void FillErrorStrings(int lSetError) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("FillErrorStrings", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            this.ocx.FillErrorStrings(lSetError);
+        }
+        
+        /// <summary>
+        /// All the String wrappers turn a numeric status or flag value into text by asking the
+        /// control. No mapping is done in this class, so the text for an unknown value depends on
+        /// the control.
+        /// </summary>
+        public virtual string StringLINEERR(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEERR", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEERR(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEBEARERMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEBEARERMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEBEARERMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINETONEMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINETONEMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINETONEMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEADDRCAP(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEADDRCAP", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEADDRCAP(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINECALLPARTYID(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECALLPARTYID", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECALLPARTYID(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINECALLINFOSTATE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECALLINFOSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECALLINFOSTATE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINECALLSTATE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECALLSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECALLSTATE(iValue);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// This is the only converter that takes two values. The state is passed alongside the mode
+        /// value, and both go to the control in this order.
+        /// </summary>
+        public virtual string StringLINECALLSTATEMODE(int iState, int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECALLSTATEMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECALLSTATEMODE(iState, iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEBUSYMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEBUSYMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEBUSYMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEDIALTONEMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEDIALTONEMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEDIALTONEMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEDISCONNECTMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEDISCONNECTMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEDISCONNECTMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINESPECIALINFO(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINESPECIALINFO", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINESPECIALINFO(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINECALLORIGIN(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECALLORIGIN", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECALLORIGIN(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINECALLREASON(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECALLREASON", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECALLREASON(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEMEDIAMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEMEDIAMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEMEDIAMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINETERMDEV(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINETERMDEV", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINETERMDEV(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINETERMMODE(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINETERMMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINETERMMODE(iValue);
+            return returnValue;
+        }
+        
+        public virtual string StringLINETERMSHARING(int iValue) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINETERMSHARING", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINETERMSHARING(iValue);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// Like the other String wrappers, this takes a single value and returns whatever text the
+        /// control produces for it.
+        /// </summary>
+        public virtual string StringLINEADDRESSSTATE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEADDRESSSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEADDRESSSTATE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEREMOVEFROMCONF(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEREMOVEFROMCONF", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEREMOVEFROMCONF(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINETRANSFERMODE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINETRANSFERMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINETRANSFERMODE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEPARKMODE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEPARKMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEPARKMODE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEFORWARDMODE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEFORWARDMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEFORWARDMODE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEADDRFEATURE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEADDRFEATURE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEADDRFEATURE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEANSWERMODE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEANSWERMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEANSWERMODE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINECONNECTEDMODE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINECONNECTEDMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINECONNECTEDMODE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEOFFERINGMODE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEOFFERINGMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEOFFERINGMODE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEDEVCAPFLAGS(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEDEVCAPFLAGS", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEDEVCAPFLAGS(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEDEVSTATE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEDEVSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEDEVSTATE(param1);
+            return returnValue;
+        }
+        
+        public virtual string StringLINEFEATURE(int param1) {
+            if ((this.ocx == null)) {
+                throw new AxHost.InvalidActiveXStateException("StringLINEFEATURE", AxHost.ActiveXInvokeKind.MethodInvoke);
+            }
+            string returnValue = this.ocx.StringLINEFEATURE(param1);
+            return returnValue;
+        }
+        
+        /// <summary>
+        /// Events from the control reach the application only through the multicaster created here.
+        /// If building it or connecting it throws, the exception is swallowed, so the control still
+        /// works for method calls but no call or line events arrive and nothing reports why.
+        /// </summary>
+        protected override void CreateSink() {
+            try {
+                this.eventMulticaster = new AxetLineEventMulticaster(this);
+                // The cookie ties the multicaster to the control's event interface for as long as
+                // the sink is attached, and DetachSink needs it to disconnect. It only stays set
+                // when both steps above succeed.
+                this.cookie = new AxHost.ConnectionPointCookie(this.ocx, this.eventMulticaster, typeof(cyraTia.IetLineEvents));
+            }
+            catch (System.Exception) {
+            }
+        }
+        
+        /// <summary>
+        /// If CreateSink failed before the cookie was assigned, Disconnect is reached on an unset
+        /// cookie. The resulting exception is swallowed along with any failure from the control
+        /// while disconnecting, so detaching never throws to the host.
+        /// </summary>
+        protected override void DetachSink() {
+            try {
+                this.cookie.Disconnect();
+            }
+            catch (System.Exception) {
+            }
+        }
+        
+        /// <summary>
+        /// Every wrapper method below depends on the interface cast here. When the cast or GetOcx
+        /// fails, the exception is swallowed, ocx stays null, and the failure shows up later when a
+        /// wrapper throws InvalidActiveXStateException.
+        /// </summary>
+        protected override void AttachInterfaces() {
+            try {
+                this.ocx = ((cyraTia.IetLine)(this.GetOcx()));
+            }
+            catch (System.Exception) {
+            }
+        }
+
+        
+        /// <summary>
+        /// All the Raise methods below are called from the event multicaster once the control fires
+        /// an event. Each one forwards the original sender and event arguments unchanged, and the
+        /// null check turns a raise with no subscriber into a no-op.
+        /// </summary>
+        internal void RaiseOnOnAddressForward(object sender, IetLineEvents_OnAddressForwardEvent e) {
+            if ((this.a != null)) {
+                this.a(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnAddressState(object sender, IetLineEvents_OnAddressStateEvent e) {
+            if ((this.b != null)) {
+                this.b(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnBusy(object sender, IetLineEvents_OnBusyEvent e) {
+            if ((this.c != null)) {
+                this.c(sender, e);
+            }
+        }
+        
+        /// <summary>
+        /// Handlers run synchronously on the thread the multicaster calls from. An exception thrown
+        /// by a handler propagates back through the multicaster.
+        /// </summary>
+        internal void RaiseOnOnCallBegin(object sender, IetLineEvents_OnCallBeginEvent e) {
+            if ((this.d != null)) {
+                this.d(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnCalledID(object sender, IetLineEvents_OnCalledIDEvent e) {
+            if ((this.f != null)) {
+                this.f(sender, e);
+            }
+        }
+        
+        /// <summary>
+        /// This event is forwarded in the same way as OnCallBegin. The sender is passed through
+        /// rather than replaced with this control.
+        /// </summary>
+        internal void RaiseOnOnCallEnd(object sender, IetLineEvents_OnCallEndEvent e) {
+            if ((this.g != null)) {
+                this.g(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnCallerID(object sender, IetLineEvents_OnCallerIDEvent e) {
+            if ((this.h != null)) {
+                this.h(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnCallInfo(object sender, IetLineEvents_OnCallInfoEvent e) {
+            if ((this.i != null)) {
+                this.i(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnCallMediaModeChange(object sender, IetLineEvents_OnCallMediaModeChangeEvent e) {
+            if ((this.j != null)) {
+                this.j(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnCallOwnerChange(object sender, IetLineEvents_OnCallOwnerChangeEvent e) {
+            if ((this.k != null)) {
+                this.k(sender, e);
+            }
+        }
+        
+        /// <summary>
+        /// Call state changes are passed on unfiltered. Repeated notifications from the control
+        /// reach handlers each time they occur.
+        /// </summary>
+        internal void RaiseOnOnCallState(object sender, IetLineEvents_OnCallStateEvent e) {
+            if ((this.l != null)) {
+                this.l(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnConferenced(object sender, IetLineEvents_OnConferencedEvent e) {
+            if ((this.m != null)) {
+                this.m(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnConnected(object sender, IetLineEvents_OnConnectedEvent e) {
+            if ((this.n != null)) {
+                this.n(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnConnectedID(object sender, IetLineEvents_OnConnectedIDEvent e) {
+            if ((this.o != null)) {
+                this.o(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDevSpecific(object sender, IetLineEvents_OnDevSpecificEvent e) {
+            if ((this.p != null)) {
+                this.p(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDevSpecificFeature(object sender, IetLineEvents_OnDevSpecificFeatureEvent e) {
+            if ((this.q != null)) {
+                this.q(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDialing(object sender, IetLineEvents_OnDialingEvent e) {
+            if ((this.r != null)) {
+                this.r(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDialtone(object sender, IetLineEvents_OnDialtoneEvent e) {
+            if ((this.s != null)) {
+                this.s(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDigitReceived(object sender, IetLineEvents_OnDigitReceivedEvent e) {
+            if ((this.t != null)) {
+                this.t(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDigitsGathered(object sender, IetLineEvents_OnDigitsGatheredEvent e) {
+            if ((this.u != null)) {
+                this.u(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnDigitsSent(object sender, IetLineEvents_OnDigitsSentEvent e) {
+            if ((this.v != null)) {
+                this.v(sender, e);
+            }
+        }
+        
+        /// <summary>
+        /// This does no tidying of its own. It only forwards the disconnect notice to whatever is
+        /// subscribed.
+        /// </summary>
+        internal void RaiseOnOnDisconnected(object sender, IetLineEvents_OnDisconnectedEvent e) {
+            if ((this.w != null)) {
+                this.w(sender, e);
+            }
+        }
+        
+        /// <summary>
+        /// This event carries plain EventArgs rather than a dedicated event class, so handlers
+        /// receive no error details from the event itself.
+        /// </summary>
+        internal void RaiseOnOnError(object sender, System.EventArgs e) {
+            if ((this.x != null)) {
+                this.x(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnHold(object sender, IetLineEvents_OnHoldEvent e) {
+            if ((this.y != null)) {
+                this.y(sender, e);
+            }
+        }
+        
+        internal void RaiseOnOnHoldPendingConference(object sender, IetLineEvents_OnHoldPendingConferenceEvent e) {
+            if ((this.z != null)) {
+                this.z(sender, e);
+            }
+        }
+        
+        /// <summary>
+        /// This is the last forwarder. Every event the multicaster routes here follows the same
+        /// guard-then-invoke pattern.
+        /// </summary>
+        internal void RaiseOnOnHoldPendingTransfer(object sender, IetLineEvents_OnHoldPendingTransferEvent e) {
+            if ((this.aa != null)) {
+                this.aa(sender, e);
+            }
+        }
+    }
+}

@@ -1,0 +1,10 @@
+Public Class Dialog1
+
+    ''' <summary>
+    ''' Close sets no DialogResult, so ShowDialog returns Cancel either way.
+    ''' </summary>
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+
+        Me.Close()
+    End Sub
+End Class

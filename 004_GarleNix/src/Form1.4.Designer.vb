@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AxetPlay2 As AxetTT37.AxetPlay
+    Friend WithEvents AxetRecord2 As AxetTT37.AxetRecord
+    Friend WithEvents AxetPlay3 As AxetTT37.AxetPlay
+    Friend WithEvents PlayfileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents MarkasdoneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarkaspendingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ClearwholelistToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Timer_restart As System.Windows.Forms.Timer
+    Friend WithEvents timer_restart2 As System.Windows.Forms.Timer
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents SavelogfileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton_play As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_pause As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_rewind As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_fastforward As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_stop As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_record As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_openencrypted As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MiniWindowsMediaPlayerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureHandsetOffHook As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureHandsetOnHook As System.Windows.Forms.PictureBox
+    Friend WithEvents SwitchapplicationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowMiniMediaPlayerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearwholelistToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton10 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents WindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MiniwindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NormalwindowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
