@@ -5,7 +5,7 @@ using System.Windows.Forms;
 using DrasaRel.CryptographyLib;
 using Xunit;
 
-namespace Parts.Tests
+namespace CryptographyLib.Tests
 {
     public class FileCryptoTests
     {
