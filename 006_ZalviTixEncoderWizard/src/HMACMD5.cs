@@ -23,6 +23,13 @@ namespace ZalviTix.EncoderWizard
 			this.m_pak = sUnlockCode;
 		}
 
+		// Byte array input version with a byte key: the HMAC-MD5 of RFC 2104
+		public byte[] ComputeDigest(ref byte[] naInputData, byte[] naKey)
+		{
+			using( System.Security.Cryptography.HMACMD5 oHMAC = new System.Security.Cryptography.HMACMD5( naKey ) )
+				return oHMAC.ComputeHash( naInputData );
+		}
+
     // Byte array input version with a string key
 		public byte[] ComputeDigest(ref byte[] naInputData, string sKey)
 		{

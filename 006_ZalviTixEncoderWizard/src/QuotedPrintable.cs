@@ -30,9 +30,9 @@ namespace ZalviTix.EncoderWizard
 		/// </summary>
 		public QuotedPrintable(string sUnlockCode)
 		{
-			if(! LicenseValidator.IsValidUnlockCode(sUnlockCode))
+			if(! LicenseValidator.IsValidKey(sUnlockCode))
 			{
-				LicenseValidator.ShowUnregisteredNotice();
+				LicenseValidator.ShowUnlicensedNotice();
 			}
 		}
 
@@ -445,6 +445,7 @@ namespace ZalviTix.EncoderWizard
 					{
 						if( (baInputData.Length-1) < (i+j) )
 						{
+							System.Array.Resize(ref baTempData, CopyOutMark);
 							return baTempData;
 						}
 					}
@@ -482,6 +483,7 @@ namespace ZalviTix.EncoderWizard
 							// far as the quoted-printable specification goes, but
 							// its odd the first time it doesn't follow the RFC for
 							// me.  Some characters get messed up in the encoding
+							System.Array.Resize(ref baTempData, CopyOutMark);
 							return baTempData;
 						}
 
@@ -527,6 +529,7 @@ namespace ZalviTix.EncoderWizard
 			this.m_MessagePainter(i,TempDataLength,false);
 
 			// return the formatted data
+			System.Array.Resize(ref baTempData, CopyOutMark);
 			return baTempData;
 
 		}

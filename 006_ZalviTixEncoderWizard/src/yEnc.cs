@@ -29,9 +29,9 @@ namespace ZalviTix.EncoderWizard
 		{
 			// The unlock code is checked before it is stored, and every CRC32 created later
 			// receives the stored code.
-			if (!LicenseValidator.p(sUnlockCode))
+			if (!LicenseValidator.IsValidKey(sUnlockCode))
 			{
-				LicenseValidator.p();
+				LicenseValidator.ShowUnlicensedNotice();
 			}
 			unlockCode = sUnlockCode;
 		}
