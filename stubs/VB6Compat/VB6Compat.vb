@@ -41,12 +41,16 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     End Class
 
     ''' <summary>
-    ''' Lists the files in Path that fit Pattern; FileName is the selected one.
+    ''' Lists the files in Path that fit Pattern, sorted by name; FileName is the selected one.
     ''' </summary>
     Public Class FileListBox
         Inherits ListBox
 
         Private currentPath As String = ""
+
+        Public Sub New()
+            Sorted = True
+        End Sub
 
         Public Property Pattern() As String = "*.*"
 
