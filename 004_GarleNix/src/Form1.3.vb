@@ -24,7 +24,7 @@ Partial Public Class Form1
             ToolStripButton_pause.ToolTipText = ""
             ' POSITIONSECOND is the value Timer1 last stored, not the position after the seek. Str
             ' puts a leading space before positive numbers, so Left 6 of 12.3456 gives " 12.34".
-            lbx_display.Items.Add(DateTime.Now + ": dictation playback restarted at " + Left(Str(POSITIONSECOND), 6) + " s")
+            lbx_display.Items.Add(DateTime.Now + ": dictation playback restarted at " + Strings.Left(Str(POSITIONSECOND), 6) + " s")
 
 
             AxetPlay2.DeviceActive = True
@@ -51,7 +51,7 @@ Partial Public Class Form1
 
             PAUSESTATUS = True
             ToolStripButton_pause.ToolTipText = ""
-            lbx_display.Items.Add(DateTime.Now + ": dictation playback paused at " + Left(Str(POSITIONSECOND), 6) + " s")
+            lbx_display.Items.Add(DateTime.Now + ": dictation playback paused at " + Strings.Left(Str(POSITIONSECOND), 6) + " s")
 
 
             ' Keeping the position in TextBox2 is what sends the next play click down the resume
@@ -148,7 +148,7 @@ Partial Public Class Form1
 
 
             PAUSESTATUS = False
-            lbx_display.Items.Add(DateTime.Now + ": dictation playback restarted at " + Left(Str(Val(lbl_pause.Text) - Val(Form2.RichTextBox10.Text)), 6) + " s")
+            lbx_display.Items.Add(DateTime.Now + ": dictation playback restarted at " + Strings.Left(Str(Val(lbl_pause.Text) - Val(Form2.RichTextBox10.Text)), 6) + " s")
 
             Form2.RichTextBox_controller1.Text = "Pause"
 
@@ -169,7 +169,7 @@ Partial Public Class Form1
             PAUSESTATUS = True
             ToolStripButton_pause.ToolTipText = "Pause/Restart"
 
-            lbx_display.Items.Add(DateTime.Now + ": dictation playback paused at " + Left(Str(POSITIONSECOND), 6) + " s")
+            lbx_display.Items.Add(DateTime.Now + ": dictation playback paused at " + Strings.Left(Str(POSITIONSECOND), 6) + " s")
 
             TextBox2.Text = AxetPlay2.PositionSecond
 
@@ -259,7 +259,7 @@ ErrorHandler:
         ' the error and the labels below keep their old text.
         ToolStripProgressBar1.Value = AxetPlay2.PositionPercent
 
-        lbl_timer.Text = Left(Str(AxetPlay2.PositionSecond), 5)
+        lbl_timer.Text = Strings.Left(Str(AxetPlay2.PositionSecond), 5)
 
         ' A zero byte position leaves the "N/A" set when the file was opened.
         If AxetPlay2.PositionByte <> 0 Then
