@@ -1,7 +1,50 @@
 namespace AxetTT37
 {
-    public partial class AxetLine : System.Windows.Forms.AxHost
+    public partial class AxetLine : AxHost
     {
+        private IetLineEvents_OnAddressForwardEventHandler onAddressForwardEvent;
+        private IetLineEvents_OnAddressStateEventHandler onAddressStateEvent;
+        private IetLineEvents_OnBusyEventHandler onBusyEvent;
+        private IetLineEvents_OnCallBeginEventHandler onCallBeginEvent;
+        private IetLineEvents_OnCalledIDEventHandler onCalledIDEvent;
+        private IetLineEvents_OnCallEndEventHandler onCallEndEvent;
+        private IetLineEvents_OnCallerIDEventHandler onCallerIDEvent;
+        private IetLineEvents_OnCallInfoEventHandler onCallInfoEvent;
+        private IetLineEvents_OnCallMediaModeChangeEventHandler onCallMediaModeChangeEvent;
+        private IetLineEvents_OnCallOwnerChangeEventHandler onCallOwnerChangeEvent;
+        private IetLineEvents_OnCallStateEventHandler onCallStateEvent;
+        private IetLineEvents_OnConferencedEventHandler onConferencedEvent;
+        private IetLineEvents_OnConnectedEventHandler onConnectedEvent;
+        private IetLineEvents_OnConnectedIDEventHandler onConnectedIDEvent;
+        private IetLineEvents_OnDevSpecificEventHandler onDevSpecificEvent;
+        private IetLineEvents_OnDevSpecificFeatureEventHandler onDevSpecificFeatureEvent;
+        private IetLineEvents_OnDialingEventHandler onDialingEvent;
+        private IetLineEvents_OnDialtoneEventHandler onDialtoneEvent;
+        private IetLineEvents_OnDigitReceivedEventHandler onDigitReceivedEvent;
+        private IetLineEvents_OnDigitsGatheredEventHandler onDigitsGatheredEvent;
+        private IetLineEvents_OnDigitsSentEventHandler onDigitsSentEvent;
+        private IetLineEvents_OnDisconnectedEventHandler onDisconnectedEvent;
+        private System.EventHandler onErrorEvent;
+        private IetLineEvents_OnHoldEventHandler onHoldEvent;
+        private IetLineEvents_OnHoldPendingConferenceEventHandler onHoldPendingConferenceEvent;
+        private IetLineEvents_OnHoldPendingTransferEventHandler onHoldPendingTransferEvent;
+        private IetLineEvents_OnLineStateEventHandler onLineStateEvent;
+        private IetLineEvents_OnProceedingEventHandler onProceedingEvent;
+        private IetLineEvents_OnToneSentEventHandler onToneSentEvent;
+        private IetLineEvents_OnIdleEventHandler onIdleEvent;
+        private System.EventHandler onMessageOffEvent;
+        private System.EventHandler onMessageOnEvent;
+        private IetLineEvents_OnOfferingEventHandler onOfferingEvent;
+        private IetLineEvents_OnRedirectingIDEventHandler onRedirectingIDEvent;
+        private IetLineEvents_OnRedirectionIDEventHandler onRedirectionIDEvent;
+        private IetLineEvents_OnRingEventHandler onRingEvent;
+        private IetLineEvents_OnRingBackEventHandler onRingBackEvent;
+        private IetLineEvents_OnSilenceEventHandler onSilenceEvent;
+        private IetLineEvents_OnSpecialInfoEventHandler onSpecialInfoEvent;
+        private IetLineEvents_OnTAPIMessageEventHandler onTAPIMessageEvent;
+        private IetLineEvents_OnTAPIReplyEventHandler onTAPIReplyEvent;
+        private IetLineEvents_OnLogEventHandler onLogEvent;
+
         /// <summary>
         /// Every event accessor below takes a lock through MethodImplOptions.Synchronized, so adds
         /// and removes from different threads cannot lose a subscriber while the delegate field is

@@ -3,7 +3,7 @@ namespace AxetTT37 {
     using System.Windows.Forms;
     
     
-    public partial class AxetLine : System.Windows.Forms.AxHost {
+    public partial class AxetLine : AxHost {
         
         /// <summary>
         /// Every member in this class keeps the same rule: while the control is not yet created,

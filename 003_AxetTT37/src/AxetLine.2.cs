@@ -721,5 +721,283 @@ namespace AxetTT37 {
 				ocx.CallConnectedIDEventFilter = value;
 			}
 		}
+
+		/// <summary>
+		/// The line device, the call and its monitoring, as the program uses them; the control gives
+		/// no dispatch ids for these.
+		/// </summary>
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int AddressCapabilitiesCallFeatures {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("AddressCapabilitiesCallFeatures", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.AddressCapabilitiesCallFeatures;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual bool CallActive {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallActive", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallActive;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallActive", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.CallActive = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual string CallConnectedIDName {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallConnectedIDName", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallConnectedIDName;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual string CallConnectedIDNumber {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallConnectedIDNumber", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallConnectedIDNumber;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int CallDisconnectMode {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallDisconnectMode", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallDisconnectMode;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int CallHandle {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallHandle", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallHandle;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallHandle", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.CallHandle = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual bool CallMonitorDigitsActive {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallMonitorDigitsActive", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallMonitorDigitsActive;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallMonitorDigitsActive", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.CallMonitorDigitsActive = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual bool CallMonitorSilenceActive {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallMonitorSilenceActive", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallMonitorSilenceActive;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallMonitorSilenceActive", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.CallMonitorSilenceActive = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int CallMonitorSilenceDuration {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallMonitorSilenceDuration", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallMonitorSilenceDuration;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallMonitorSilenceDuration", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.CallMonitorSilenceDuration = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int CallOrigin {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallOrigin", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallOrigin;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual string CallPhoneNumber {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallPhoneNumber", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.CallPhoneNumber;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("CallPhoneNumber", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.CallPhoneNumber = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual bool DeviceActive {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceActive", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.DeviceActive;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceActive", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.DeviceActive = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int DeviceCount {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceCount", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.DeviceCount;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int DeviceID {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceID", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.DeviceID;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceID", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.DeviceID = value;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual StdVCL.IStrings DeviceList {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceList", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.DeviceList;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int DeviceMediaModesActive {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceMediaModesActive", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.DeviceMediaModesActive;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual string DeviceName {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("DeviceName", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.DeviceName;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual bool PhoneAvailable {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("PhoneAvailable", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.PhoneAvailable;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual int PhoneID {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("PhoneID", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.PhoneID;
+			}
+		}
+
+		[Browsable(false)]
+		[DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+		public virtual bool PrivilegeNone {
+			get {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("PrivilegeNone", ActiveXInvokeKind.PropertyGet);
+				}
+				return ocx.PrivilegeNone;
+			}
+			set {
+				if (ocx == null) {
+					throw new InvalidActiveXStateException("PrivilegeNone", ActiveXInvokeKind.PropertySet);
+				}
+				ocx.PrivilegeNone = value;
+			}
+		}
 	}
 }

@@ -664,20 +664,20 @@ namespace AxetTT37 {
         /// null check turns a raise with no subscriber into a no-op.
         /// </summary>
         internal void RaiseOnOnAddressForward(object sender, IetLineEvents_OnAddressForwardEvent e) {
-            if ((this.a != null)) {
-                this.a(sender, e);
+            if ((this.onAddressForwardEvent != null)) {
+                this.onAddressForwardEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnAddressState(object sender, IetLineEvents_OnAddressStateEvent e) {
-            if ((this.b != null)) {
-                this.b(sender, e);
+            if ((this.onAddressStateEvent != null)) {
+                this.onAddressStateEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnBusy(object sender, IetLineEvents_OnBusyEvent e) {
-            if ((this.c != null)) {
-                this.c(sender, e);
+            if ((this.onBusyEvent != null)) {
+                this.onBusyEvent(sender, e);
             }
         }
         
@@ -686,14 +686,14 @@ namespace AxetTT37 {
         /// by a handler propagates back through the multicaster.
         /// </summary>
         internal void RaiseOnOnCallBegin(object sender, IetLineEvents_OnCallBeginEvent e) {
-            if ((this.d != null)) {
-                this.d(sender, e);
+            if ((this.onCallBeginEvent != null)) {
+                this.onCallBeginEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnCalledID(object sender, IetLineEvents_OnCalledIDEvent e) {
-            if ((this.f != null)) {
-                this.f(sender, e);
+            if ((this.onCalledIDEvent != null)) {
+                this.onCalledIDEvent(sender, e);
             }
         }
         
@@ -702,32 +702,32 @@ namespace AxetTT37 {
         /// rather than replaced with this control.
         /// </summary>
         internal void RaiseOnOnCallEnd(object sender, IetLineEvents_OnCallEndEvent e) {
-            if ((this.g != null)) {
-                this.g(sender, e);
+            if ((this.onCallEndEvent != null)) {
+                this.onCallEndEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnCallerID(object sender, IetLineEvents_OnCallerIDEvent e) {
-            if ((this.h != null)) {
-                this.h(sender, e);
+            if ((this.onCallerIDEvent != null)) {
+                this.onCallerIDEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnCallInfo(object sender, IetLineEvents_OnCallInfoEvent e) {
-            if ((this.i != null)) {
-                this.i(sender, e);
+            if ((this.onCallInfoEvent != null)) {
+                this.onCallInfoEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnCallMediaModeChange(object sender, IetLineEvents_OnCallMediaModeChangeEvent e) {
-            if ((this.j != null)) {
-                this.j(sender, e);
+            if ((this.onCallMediaModeChangeEvent != null)) {
+                this.onCallMediaModeChangeEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnCallOwnerChange(object sender, IetLineEvents_OnCallOwnerChangeEvent e) {
-            if ((this.k != null)) {
-                this.k(sender, e);
+            if ((this.onCallOwnerChangeEvent != null)) {
+                this.onCallOwnerChangeEvent(sender, e);
             }
         }
         
@@ -736,68 +736,68 @@ namespace AxetTT37 {
         /// reach handlers each time they occur.
         /// </summary>
         internal void RaiseOnOnCallState(object sender, IetLineEvents_OnCallStateEvent e) {
-            if ((this.l != null)) {
-                this.l(sender, e);
+            if ((this.onCallStateEvent != null)) {
+                this.onCallStateEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnConferenced(object sender, IetLineEvents_OnConferencedEvent e) {
-            if ((this.m != null)) {
-                this.m(sender, e);
+            if ((this.onConferencedEvent != null)) {
+                this.onConferencedEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnConnected(object sender, IetLineEvents_OnConnectedEvent e) {
-            if ((this.n != null)) {
-                this.n(sender, e);
+            if ((this.onConnectedEvent != null)) {
+                this.onConnectedEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnConnectedID(object sender, IetLineEvents_OnConnectedIDEvent e) {
-            if ((this.o != null)) {
-                this.o(sender, e);
+            if ((this.onConnectedIDEvent != null)) {
+                this.onConnectedIDEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDevSpecific(object sender, IetLineEvents_OnDevSpecificEvent e) {
-            if ((this.p != null)) {
-                this.p(sender, e);
+            if ((this.onDevSpecificEvent != null)) {
+                this.onDevSpecificEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDevSpecificFeature(object sender, IetLineEvents_OnDevSpecificFeatureEvent e) {
-            if ((this.q != null)) {
-                this.q(sender, e);
+            if ((this.onDevSpecificFeatureEvent != null)) {
+                this.onDevSpecificFeatureEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDialing(object sender, IetLineEvents_OnDialingEvent e) {
-            if ((this.r != null)) {
-                this.r(sender, e);
+            if ((this.onDialingEvent != null)) {
+                this.onDialingEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDialtone(object sender, IetLineEvents_OnDialtoneEvent e) {
-            if ((this.s != null)) {
-                this.s(sender, e);
+            if ((this.onDialtoneEvent != null)) {
+                this.onDialtoneEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDigitReceived(object sender, IetLineEvents_OnDigitReceivedEvent e) {
-            if ((this.t != null)) {
-                this.t(sender, e);
+            if ((this.onDigitReceivedEvent != null)) {
+                this.onDigitReceivedEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDigitsGathered(object sender, IetLineEvents_OnDigitsGatheredEvent e) {
-            if ((this.u != null)) {
-                this.u(sender, e);
+            if ((this.onDigitsGatheredEvent != null)) {
+                this.onDigitsGatheredEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnDigitsSent(object sender, IetLineEvents_OnDigitsSentEvent e) {
-            if ((this.v != null)) {
-                this.v(sender, e);
+            if ((this.onDigitsSentEvent != null)) {
+                this.onDigitsSentEvent(sender, e);
             }
         }
         
@@ -806,8 +806,8 @@ namespace AxetTT37 {
         /// subscribed.
         /// </summary>
         internal void RaiseOnOnDisconnected(object sender, IetLineEvents_OnDisconnectedEvent e) {
-            if ((this.w != null)) {
-                this.w(sender, e);
+            if ((this.onDisconnectedEvent != null)) {
+                this.onDisconnectedEvent(sender, e);
             }
         }
         
@@ -816,20 +816,20 @@ namespace AxetTT37 {
         /// receive no error details from the event itself.
         /// </summary>
         internal void RaiseOnOnError(object sender, System.EventArgs e) {
-            if ((this.x != null)) {
-                this.x(sender, e);
+            if ((this.onErrorEvent != null)) {
+                this.onErrorEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnHold(object sender, IetLineEvents_OnHoldEvent e) {
-            if ((this.y != null)) {
-                this.y(sender, e);
+            if ((this.onHoldEvent != null)) {
+                this.onHoldEvent(sender, e);
             }
         }
         
         internal void RaiseOnOnHoldPendingConference(object sender, IetLineEvents_OnHoldPendingConferenceEvent e) {
-            if ((this.z != null)) {
-                this.z(sender, e);
+            if ((this.onHoldPendingConferenceEvent != null)) {
+                this.onHoldPendingConferenceEvent(sender, e);
             }
         }
         
@@ -838,8 +838,8 @@ namespace AxetTT37 {
         /// guard-then-invoke pattern.
         /// </summary>
         internal void RaiseOnOnHoldPendingTransfer(object sender, IetLineEvents_OnHoldPendingTransferEvent e) {
-            if ((this.aa != null)) {
-                this.aa(sender, e);
+            if ((this.onHoldPendingTransferEvent != null)) {
+                this.onHoldPendingTransferEvent(sender, e);
             }
         }
     }

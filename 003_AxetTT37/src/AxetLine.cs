@@ -1,7 +1,19 @@
 namespace AxetTT37
 {
-    public partial class AxetLine : System.Windows.Forms.AxHost
+    [AxHost.ClsidAttribute("{cdffb52b-be3e-4052-a77e-d52a510cdfd7}"), System.ComponentModel.DefaultEvent("OnCallState"), System.ComponentModel.DesignTimeVisible(true)]
+    public partial class AxetLine : AxHost
     {
+        /// <summary>
+        /// Null until AttachInterfaces has the control; every member checks it first.
+        /// </summary>
+        private cyraTia.IetLine ocx;
+        private AxetLineEventMulticaster eventMulticaster;
+        private AxHost.ConnectionPointCookie cookie;
+
+        public AxetLine() : base("cdffb52b-be3e-4052-a77e-d52a510cdfd7")
+        {
+        }
+
         /// <summary>
         /// Browsable(false) keeps this switch out of the property grid. Hidden serialization stops
         /// the designer from writing it into InitializeComponent, so a value chosen at design time

@@ -13,32 +13,32 @@ public partial class AxetLine : AxHost
     {
         // The null test guards against invoking an empty delegate, which would throw
         // NullReferenceException when no handler is subscribed.
-        if (ab != null)
+        if (onLineStateEvent != null)
         {
             // Handlers run synchronously, so an exception thrown here propagates back into the
             // sink method that called this raiser.
-            ab(sender, e);
+            onLineStateEvent(sender, e);
         }
     }
     internal void RaiseOnOnProceeding(object sender, IetLineEvents_OnProceedingEvent e)
     {
-        if (ac != null)
+        if (onProceedingEvent != null)
         {
-            ac(sender, e);
+            onProceedingEvent(sender, e);
         }
     }
     internal void RaiseOnOnToneSent(object sender, IetLineEvents_OnToneSentEvent e)
     {
-        if (ad != null)
+        if (onToneSentEvent != null)
         {
-            ad(sender, e);
+            onToneSentEvent(sender, e);
         }
     }
     internal void RaiseOnOnIdle(object sender, IetLineEvents_OnIdleEvent e)
     {
-        if (ae != null)
+        if (onIdleEvent != null)
         {
-            ae(sender, e);
+            onIdleEvent(sender, e);
         }
     }
     /// <summary>
@@ -47,9 +47,9 @@ public partial class AxetLine : AxHost
     /// </summary>
     internal void RaiseOnOnMessageOff(object sender, System.EventArgs e)
     {
-        if (af != null)
+        if (onMessageOffEvent != null)
         {
-            af(sender, e);
+            onMessageOffEvent(sender, e);
         }
     }
     /// <summary>
@@ -57,30 +57,30 @@ public partial class AxetLine : AxHost
     /// </summary>
     internal void RaiseOnOnMessageOn(object sender, System.EventArgs e)
     {
-        if (ag != null)
+        if (onMessageOnEvent != null)
         {
-            ag(sender, e);
+            onMessageOnEvent(sender, e);
         }
     }
     internal void RaiseOnOnOffering(object sender, IetLineEvents_OnOfferingEvent e)
     {
-        if (ah != null)
+        if (onOfferingEvent != null)
         {
-            ah(sender, e);
+            onOfferingEvent(sender, e);
         }
     }
     internal void RaiseOnOnRedirectingID(object sender, IetLineEvents_OnRedirectingIDEvent e)
     {
-        if (ai != null)
+        if (onRedirectingIDEvent != null)
         {
-            ai(sender, e);
+            onRedirectingIDEvent(sender, e);
         }
     }
     internal void RaiseOnOnRedirectionID(object sender, IetLineEvents_OnRedirectionIDEvent e)
     {
-        if (aj != null)
+        if (onRedirectionIDEvent != null)
         {
-            aj(sender, e);
+            onRedirectionIDEvent(sender, e);
         }
     }
     /// <summary>
@@ -89,44 +89,44 @@ public partial class AxetLine : AxHost
     /// </summary>
     internal void RaiseOnOnRing(object sender, IetLineEvents_OnRingEvent e)
     {
-        if (ak != null)
+        if (onRingEvent != null)
         {
-            ak(sender, e);
+            onRingEvent(sender, e);
         }
     }
     internal void RaiseOnOnRingBack(object sender, IetLineEvents_OnRingBackEvent e)
     {
-        if (al != null)
+        if (onRingBackEvent != null)
         {
-            al(sender, e);
+            onRingBackEvent(sender, e);
         }
     }
     internal void RaiseOnOnSilence(object sender, IetLineEvents_OnSilenceEvent e)
     {
-        if (am != null)
+        if (onSilenceEvent != null)
         {
-            am(sender, e);
+            onSilenceEvent(sender, e);
         }
     }
     internal void RaiseOnOnSpecialInfo(object sender, IetLineEvents_OnSpecialInfoEvent e)
     {
-        if (an != null)
+        if (onSpecialInfoEvent != null)
         {
-            an(sender, e);
+            onSpecialInfoEvent(sender, e);
         }
     }
     internal void RaiseOnOnTAPIMessage(object sender, IetLineEvents_OnTAPIMessageEvent e)
     {
-        if (ao != null)
+        if (onTAPIMessageEvent != null)
         {
-            ao(sender, e);
+            onTAPIMessageEvent(sender, e);
         }
     }
     internal void RaiseOnOnTAPIReply(object sender, IetLineEvents_OnTAPIReplyEvent e)
     {
-        if (ap != null)
+        if (onTAPIReplyEvent != null)
         {
-            ap(sender, e);
+            onTAPIReplyEvent(sender, e);
         }
     }
     /// <summary>
@@ -134,9 +134,9 @@ public partial class AxetLine : AxHost
     /// </summary>
     internal void RaiseOnOnLog(object sender, IetLineEvents_OnLogEvent e)
     {
-        if (aq != null)
+        if (onLogEvent != null)
         {
-            aq(sender, e);
+            onLogEvent(sender, e);
         }
     }
 }
