@@ -92,6 +92,10 @@ Public Module TheProgram
                 For Each box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                     If box.Modal AndAlso box.Visible AndAlso TypeOf box IsNot Form1 Then
                         box.Invoke(Sub()
+                                       If FileToOpen IsNot Nothing AndAlso box.GetType().Name = "DialogForm" Then
+                                           TypeFileName(box)
+                                           Return
+                                       End If
                                        SyncLock Said
                                            Said.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & MessageText(box))
                                        End SyncLock
@@ -102,6 +106,31 @@ Public Module TheProgram
             Catch ex As InvalidOperationException
             End Try
         Loop
+    End Sub
+
+    ''' <summary>The file a test wants chosen in the next open dialog (Nothing: the dialog is answered like a message box).</summary>
+    Public FileToOpen As String
+
+    ' Mono's file dialog (a CommonDialog.DialogForm): a user types the name in its editable "File name:" box and presses its Open button.
+    Private Sub TypeFileName(dialog As Form)
+        Dim boxes As New Queue(Of Control)(dialog.Controls.Cast(Of Control)())
+        Do While boxes.Count > 0
+            Dim box = boxes.Dequeue()
+            If box.GetType() Is GetType(ComboBox) AndAlso CType(box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then box.Text = FileToOpen
+            For Each inner As Control In box.Controls
+                boxes.Enqueue(inner)
+            Next
+        Loop
+        FileToOpen = Nothing
+        CType(dialog.AcceptButton, Button).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the toolkit's own step for a user's input that no public member raises: a click on a
+    ''' context menu's item (its menu's OnItemClicked), a trackbar's scroll (OnScroll).
+    ''' </summary>
+    Public Sub UserInput(target As Object, method As String, ParamArray args As Object())
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Sub
 
     ' Mono's message box draws its text itself; it keeps it in a field.
