@@ -70,11 +70,11 @@ Partial Public Class Form1
         End If
 
         tmr_record.Enabled = True
-        lbl_timerrec.Text = ""
 
 
         ' Resuming a paused take exits before a new name is built, so recording continues into the
-        ' same file and SESSIONNUMBER does not advance.
+        ' same file, its recording time (and the unregistered limit) counts on, and SESSIONNUMBER
+        ' does not advance.
         If AxetRecord2.DevicePause = True Then
 
             AxetPlay2.SourceFileName = "C:\Program Files\EVBENOR Dictate\Sounds\Beep2.wav"
@@ -84,6 +84,7 @@ Partial Public Class Form1
             Timer_restart.Enabled = True
             Exit Sub
         End If
+        lbl_timerrec.Text = ""
 
         Dim day As String
         Dim Month As String

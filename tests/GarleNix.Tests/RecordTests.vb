@@ -41,6 +41,8 @@ Public Class RecordTests
         Wait(400)
 
         OnUI(Sub() Main.ToolStripButton4.PerformClick())
+        Dim counted As Double = OnUI(Function() Val(Main.lbl_timerrec.Text))
+        Assert.True(counted > 0)
         OnUI(Sub()
                  Assert.True(Main.AxetRecord2.DevicePause)
                  Assert.Equal("paused", Main.ToolStripButton_record.Text)
@@ -54,6 +56,7 @@ Public Class RecordTests
                  Assert.Equal(name, Main.AxetRecord2.SourceFileName)
                  Assert.Equal(session, PVSE_TeleTact_Priv.SESSIONNUMBER)
                  Assert.True(Main.timer_recordingimage.Enabled)
+                 Assert.True(Val(Main.lbl_timerrec.Text) >= counted, "the recording time, and the unregistered limit, count on")
              End Sub)
         Wait(400)
 
