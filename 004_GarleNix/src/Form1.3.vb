@@ -156,6 +156,8 @@ Partial Public Class Form1
 
 
             AxetPlay2.PositionSecond = AxetPlay2.PositionSecond + (Val(TextBox2.Text) - Val(Form2.RichTextBox10.Text))
+            ' As in the play handler, the used position is cleared so the next play click pauses.
+            TextBox2.Text = ""
 
             Me.lbx_display.TopIndex = Me.lbx_display.Items.Count - 1
 

@@ -80,6 +80,8 @@ Public Class PlayTests
         OnUI(Sub() Main.PauseToolStripMenuItem.PerformClick())
         Assert.True(OnUI(Function() Main.AxetPlay2.DeviceActive))
         Assert.InRange(OnUI(Function() Main.AxetPlay2.PositionSecond), paused - restart, paused - restart + 0.3)
+        OnUI(Sub() Main.ToolStripButton_play.PerformClick())
+        Assert.False(OnUI(Function() Main.AxetPlay2.DeviceActive), "Play after a restart pauses")
 
         OnUI(Sub() Main.ToolStripButton_stop.PerformClick())
         Assert.False(OnUI(Function() Main.AxetPlay2.DeviceActive))
