@@ -81,6 +81,24 @@ Public Class EncryptTests
     End Sub
 
     <Fact>
+    Public Sub EncryptingWithNoRowSelectedOrAMissingFileLogsTheProblemAndWritesNothing()
+        Dim missing As String = "C:\dictations\crypt\gone.wav"
+        File.Delete(Path.Combine(DriveC, "dictations", "crypt", "gone.wav.dsf"))
+        OnUI(Sub()
+                 Main.lbx_display2.Items.Clear()
+                 Main.ToolStripButton5.PerformClick()
+                 Main.lbx_display2.Items.Add(missing)
+                 Main.lbx_display2.SelectedIndex = 0
+                 Main.ToolStripButton5.PerformClick()
+                 Assert.EndsWith(missing & " encryption problem: InFileName does not exist;  5", Main.lbx_display.Items(Main.lbx_display.Items.Count - 1))
+                 Assert.Equal(missing, Main.ToolStripStatusLabel1.Text)
+                 Assert.Equal(1, Main.lbx_display2.Items.Count)
+             End Sub)
+        Wait(300)
+        Assert.False(File.Exists(Path.Combine(DriveC, "dictations", "crypt", "gone.wav.dsf")))
+    End Sub
+
+    <Fact>
     Public Sub DecryptFromFileDecryptsTheFileItsComponentNames()
         Dim bytes As Byte() = Enumerable.Range(0, 300).Select(Function(i) CByte(i Mod 256)).ToArray()
         File.WriteAllBytes(Path.Combine(DriveC, "record1.wav"), bytes)
