@@ -644,7 +644,7 @@ ErrorHandler:
     End Sub
 
     Private Sub ShowcontrollerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowcontrollerToolStripMenuItem.Click
-        Me.Close()
+        Me.Hide()
         Form3.Show()
     End Sub
 

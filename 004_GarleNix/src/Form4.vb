@@ -27,7 +27,7 @@ Public Class Form4
             ' ends up in the err1 log line.
             AxWindowsMediaPlayer1.URL = Form1.lbx_display2.Items.Item(Form1.lbx_display2.SelectedIndex())
             ' Shows the URL from its 30th character onward.
-            lbl_filename.Text = "\\" & Mid(AxWindowsMediaPlayer1.URL, 30, Len(AxWindowsMediaPlayer1.URL) - 29)
+            lbl_filename.Text = "\\" & Mid(AxWindowsMediaPlayer1.URL, 30)
         End If
         ' Rate is the speed slider divided by 50, so the 30 to 70 range gives 0.6x to 1.4x. For
         ' example, 50 plays at 1.0 and 40 at 0.8.
@@ -92,7 +92,7 @@ err1:
 
         ' Val yields 0 for empty or non-numeric text, so the skip then leaves the position
         ' unchanged.
-        AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = AxWindowsMediaPlayer1.Ctlcontrols.currentPosition - Val(Form2.RichTextBox11.Text)
+        AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = AxWindowsMediaPlayer1.Ctlcontrols.currentPosition - Val(Form2.RichTextBox12.Text)
         ' Re-applies the slider rate after the seek, so a skip ends any fixed slow rate set by
         ' play slow.
         TrackBar1_Scroll(100, e)
@@ -103,7 +103,7 @@ err1:
         COUNTER1 = 0
         COUNTER1 = 0
         Timer_rewindduration.Enabled = False
-        AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = AxWindowsMediaPlayer1.Ctlcontrols.currentPosition + Val(Form2.RichTextBox12.Text)
+        AxWindowsMediaPlayer1.Ctlcontrols.currentPosition = AxWindowsMediaPlayer1.Ctlcontrols.currentPosition + Val(Form2.RichTextBox11.Text)
         TrackBar1_Scroll(100, e)
     End Sub
 

@@ -110,6 +110,16 @@ Public Module TheProgram
         Return If(field Is Nothing, "", CStr(field.GetValue(box)))
     End Function
 
+    ''' <summary>Waits until the start-up timer (Timer2) has made the folders and filled the lists.</summary>
+    Public Sub Ready()
+        Assert.True(WaitFor(Function() Not Main.Timer2.Enabled AndAlso Main.DirListBox1.Path <> ""), "start-up did not finish")
+    End Sub
+
+    ''' <summary>Calls a handler or event raiser that is not public (a timer's Tick, a control's OnDragDrop).</summary>
+    Public Sub Fire(target As Object, method As String, ParamArray args() As Object)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
+    End Sub
+
     ''' <summary>Takes the texts of the message boxes answered so far.</summary>
     Public Function TakeSaid() As String
         SyncLock Said
