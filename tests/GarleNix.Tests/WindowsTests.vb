@@ -1,0 +1,97 @@
+Imports System.IO
+
+''' <summary>
+''' The program's windows: the controller (the mini dictation recorder, Form3), the mini and normal
+''' window, hide all and transparent, and the mini transcription player (Form4).
+''' </summary>
+<Collection("Program")>
+Public Class WindowsTests
+
+    Public Sub New()
+        Ready()
+    End Sub
+
+    <Fact>
+    Public Sub ShowControllerSwapsTheMainWindowForTheMiniRecorderAndBack()
+        Dim controller = OnUI(Function() GarleNix.My.MyProject.Forms.Form3)
+        ' Closing the main window would end the program that the other tests share.
+        Dim keepOpen As FormClosingEventHandler = Sub(form, closing) closing.Cancel = True
+        AddHandler Main.FormClosing, keepOpen
+        Try
+            ' Show controller is hidden in the designer (its shortcut F5 does not reach it here); its handler:
+            OnUI(Sub() Fire(Main, "ShowcontrollerToolStripMenuItem_Click", Main, EventArgs.Empty))
+            Assert.True(WaitFor(Function() controller.Visible And Not Main.Visible))
+            OnUI(Sub() controller.ShowmainwindowToolStripMenuItem.PerformClick())
+            Assert.True(WaitFor(Function() Main.Visible And Not controller.Visible))
+        Finally
+            RemoveHandler Main.FormClosing, keepOpen
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MiniNormalTransparentAndHideAllWindows()
+        ' The Window menu's items are disabled in the designer; these are their handlers.
+        OnUI(Sub()
+                 Dim settings = GarleNix.My.MyProject.Forms.Form2
+                 settings.RichTextBox_controller2.Text = "40"
+                 settings.RichTextBox_controller3.Text = "30"
+                 Fire(Main, "MiniwindowToolStripMenuItem_Click", Main, EventArgs.Empty)
+                 Assert.Equal(New Drawing.Rectangle(40, 30, 680, 140), Main.Bounds)
+                 Assert.False(Main.MenuStrip1.Visible Or Main.lbx_display2.Visible)
+                 Assert.Contains("[ to return to main window press <ctrl>+<F1> ]", Main.lbx_display.Items.Cast(Of String)())
+                 Fire(Main, "MaketransparentToolStripMenuItem_Click", Main, EventArgs.Empty)
+                 Assert.Equal(0.8, Main.Opacity, 2)
+                 Fire(Main, "NormalwindowToolStripMenuItem_Click", Main, EventArgs.Empty)
+                 Assert.Equal(New Drawing.Size(732, 456), Main.Size)
+                 Assert.True(Main.MenuStrip1.Visible And Main.lbx_display2.Visible And Main.Opacity = 1)
+                 ' Hide all minimizes, which Xvfb, having no window manager, does not do.
+                 Fire(Main, "HideallToolStripMenuItem_Click", Main, EventArgs.Empty)
+                 Main.WindowState = FormWindowState.Normal
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheMiniPlayerPlaysPausesSkipsStopsAndChangesRate()
+        ' 20 s of silence, 8 kHz 8-bit mono, with a path shorter than 30 characters.
+        Const Dictation As String = "C:\dictations\intray\mp.wav"
+        Using wave As FileStream = File.Create(Dictation)
+            Dim format As New cyraTia.Wave With {.Tag = cyraTia.Wave.Pcm, .Channels = 1, .SamplesPerSec = 8000, .AvgBytesPerSec = 8000, .BlockAlign = 1, .BitsPerSample = 8}
+            format.WriteHeader(wave, 160000)
+            wave.Write(New Byte(159999) {}, 0, 160000)
+        End Using
+        OnUI(Sub()
+                 GarleNix.My.MyProject.Forms.Form2.RichTextBox11.Text = "5"
+                 GarleNix.My.MyProject.Forms.Form2.RichTextBox12.Text = "2"
+                 Main.lbx_display.Items.Clear()
+                 Main.lbx_display2.Items.Clear()
+                 Main.lbx_display2.SelectedIndex = Main.lbx_display2.Items.Add(Dictation)
+                 Main.ToolStripButton11.PerformClick()
+             End Sub)
+        Dim player = OnUI(Function() GarleNix.My.MyProject.Forms.Form4)
+        Try
+            Assert.True(WaitFor(Function() player.Visible))
+            OnUI(Sub()
+                     Assert.Empty(Main.lbx_display.Items.Cast(Of String)().Where(Function(line) line.Contains("cannot be played")))
+                     Dim controls = player.AxWindowsMediaPlayer1.Ctlcontrols
+                     player.ToolStripButton_play.PerformClick()
+                     Assert.Equal("started", player.lbl_media_counter.Text)
+                     Assert.Equal(" 20", player.lbl_length.Text)
+                     player.ToolStripButton_pause.PerformClick()
+                     Dim at As Double = controls.currentPosition
+                     player.ToolStripButton_fastforward.PerformClick()
+                     Assert.Equal(at + 5, controls.currentPosition, 3)
+                     player.ToolStripButton_rewind.PerformClick()
+                     Assert.Equal(at + 3, controls.currentPosition, 3)
+                     player.TrackBar1.Value = 60
+                     Fire(player.TrackBar1, "OnScroll", EventArgs.Empty)
+                     Assert.Equal(1.2, player.AxWindowsMediaPlayer1.settings.rate, 3)
+                     player.ToolStripButton_stop.PerformClick()
+                     Assert.Equal(0, controls.currentPosition)
+                 End Sub)
+        Finally
+            OnUI(Sub() player.ToolStripButton2.PerformClick())
+        End Try
+        Assert.True(WaitFor(Function() Not player.Visible And Main.WindowState = FormWindowState.Normal))
+    End Sub
+
+End Class
