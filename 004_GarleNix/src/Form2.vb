@@ -19,7 +19,9 @@ Public Class Form2
         For Each setting In SettingFiles()
             If File.Exists(setting.Value) Then
                 If TypeOf setting.Key Is RichTextBox Then
-                    CType(setting.Key, RichTextBox).LoadFile(setting.Value)
+                    ' SaveFile(path) writes rich text, but Mono writes plain text for a .txt name,
+                    ' whose backslashes LoadFile(path) would read as rich text control words.
+                    CType(setting.Key, RichTextBox).LoadFile(setting.Value, If(File.ReadAllText(setting.Value).StartsWith("{\rtf"), RichTextBoxStreamType.RichText, RichTextBoxStreamType.PlainText))
                 Else
                     setting.Key.Text = File.ReadAllText(setting.Value)
                 End If

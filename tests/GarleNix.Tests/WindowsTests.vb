@@ -47,6 +47,8 @@ Public Class WindowsTests
                  ' Hide all minimizes, which Xvfb, having no window manager, does not do.
                  Fire(Main, "HideallToolStripMenuItem_Click", Main, EventArgs.Empty)
                  Main.WindowState = FormWindowState.Normal
+                 settings.RichTextBox_controller2.Text = ""
+                 settings.RichTextBox_controller3.Text = ""
              End Sub)
     End Sub
 
@@ -89,7 +91,11 @@ Public Class WindowsTests
                      Assert.Equal(0, controls.currentPosition)
                  End Sub)
         Finally
-            OnUI(Sub() player.ToolStripButton2.PerformClick())
+            OnUI(Sub()
+                     player.ToolStripButton2.PerformClick()
+                     GarleNix.My.MyProject.Forms.Form2.RichTextBox11.Text = ""
+                     GarleNix.My.MyProject.Forms.Form2.RichTextBox12.Text = ""
+                 End Sub)
         End Try
         Assert.True(WaitFor(Function() Not player.Visible And Main.WindowState = FormWindowState.Normal))
     End Sub
