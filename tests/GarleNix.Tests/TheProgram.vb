@@ -110,9 +110,15 @@ Public Module TheProgram
         Return If(field Is Nothing, "", CStr(field.GetValue(box)))
     End Function
 
-    ''' <summary>Waits until the start-up timer (Timer2) has made the folders and filled the lists.</summary>
+    ''' <summary>Waits until the start-up timer (Timer2) has made the folders and filled the lists, and the main window is up.</summary>
     Public Sub Ready()
         Assert.True(WaitFor(Function() Not Main.Timer2.Enabled AndAlso Main.DirListBox1.Path <> ""), "start-up did not finish")
+        ' The registration timer hides Form1 behind its notice each minute; close it as a user would.
+        OnUI(Sub()
+                 For Each notice As Form5 In Application.OpenForms.OfType(Of Form5)().ToArray()
+                     notice.OK_Button.PerformClick()
+                 Next
+             End Sub)
     End Sub
 
     ''' <summary>Calls a handler or event raiser that is not public (a timer's Tick, a control's OnDragDrop).</summary>
