@@ -100,4 +100,18 @@ Public Class WindowsTests
         Assert.True(WaitFor(Function() Not player.Visible And Main.WindowState = FormWindowState.Normal))
     End Sub
 
+    <Fact>
+    Public Sub DialogTwoOpensFromTheShowButtonAndCancelClosesIt()
+        ' Answer None leaves the dialog to the test; cmd_showword is hidden in the designer, so its handler:
+        Answer = DialogResult.None
+        Try
+            Main.BeginInvoke(New Action(Sub() Fire(Main, "cmd_showword_Click", Main, EventArgs.Empty)))
+            Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of Dialog2)().Any(Function(shown) shown.Visible)))
+            OnUI(Sub() Application.OpenForms.OfType(Of Dialog2)().Single().Cancel_Button.PerformClick())
+            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of Dialog2)().Any()))
+        Finally
+            Answer = DialogResult.OK
+        End Try
+    End Sub
+
 End Class
