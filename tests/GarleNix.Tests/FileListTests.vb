@@ -126,6 +126,8 @@ Public Class FileListTests
     Public Sub SaveLogFileWritesTheLogAndSaysWhere()
         TakeSaid()
         OnUI(Sub()
+                 ' Only the test's own lines: an earlier test's log line with a line break in it cuts the text this Mono saves.
+                 Main.lbx_display.Items.Clear()
                  Main.lbx_display.Items.Add("first line")
                  Main.lbx_display.Items.Add("last line")
                  Main.SavelogfileToolStripMenuItem.PerformClick()
