@@ -1806,6 +1806,7 @@ Partial Class Form1
         Me.ContextMenuStrip1.Enabled = True
         Me.ContextMenuStrip1.GripMargin = New System.Windows.Forms.Padding(2)
         Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Open, Me.ToolStripSeparator18, Me.Encrypt, Me.Decrypt, Me.ToolStripSeparator17, Me.Delete})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlayfileToolStripMenuItem, Me.EmailToolStripMenuItem1, Me.ToolStripSeparator10, Me.MarkaspendingToolStripMenuItem, Me.MarkasdoneToolStripMenuItem, Me.ToolStripSeparator14, Me.RemovefromlistToolStripMenuItem, Me.ClearwholelistToolStripMenuItem})
         Me.ContextMenuStrip1.Location = New System.Drawing.Point(25, 89)
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.RightToLeft = System.Windows.Forms.RightToLeft.No

@@ -77,6 +77,8 @@ Public Class FileListTests
 
     <Fact>
     Public Sub MarkAsDoneAndPendingListACopyUnderTheNewName()
+        ' Both are items of the file list's context menu.
+        Assert.True(OnUI(Function() Main.MarkasdoneToolStripMenuItem.Owner Is Main.ContextMenuStrip1 And Main.MarkaspendingToolStripMenuItem.Owner Is Main.ContextMenuStrip1))
         ClickOnRow(0, Main.MarkasdoneToolStripMenuItem)
         ClickOnRow(0, Main.MarkaspendingToolStripMenuItem)
         Assert.Equal(New String() {Folder & "\a_done.wav", Folder & "\b_pending.wav"}, Listed())
