@@ -186,7 +186,7 @@ ErrorHandler:
 
 
     End Sub
-    Private Sub cmd_dialnumber1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmd_dialnumber1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_dial.Click
 
         AxetLine2.DeviceActive = True
 

@@ -392,7 +392,7 @@ ErrorHandler:
         TextSPGain.Text = Str(AxetPhone2.SpeakerphoneGain)
     End Sub
 
-    Private Sub axetphone2_OnSpeakerphoneHookSwitch(ByVal Sender As Object, ByVal e As System.EventArgs) Handles AxetPhone2.OnSpeakerphoneVolume
+    Private Sub axetphone2_OnSpeakerphoneHookSwitch(ByVal Sender As Object, ByVal e As System.EventArgs) Handles AxetPhone2.OnSpeakerphoneHookSwitch
         lbx_display.Items.Add("etPhone1.OnSpeakerphoneHookSwitch")
         If AxetPhone2.SpeakerphoneMicrophoneAndSpeaker Then
             lbx_display.Items.Add("etPhone1.SpeakerphoneMicrophoneAndSpeaker = True")
@@ -502,15 +502,16 @@ ErrorHandler:
         lbx_display.Items.Add(Date.Now & ": line connected")
         lbx_display.TopIndex = lbx_display.Items.Count - 1
         lbx_display.Items.Add(AxetLine2.CallConnectedIDName)
-        lbx_display.Items.Add(Str(AxetLine2.CallConnectedIDNumber))
+        lbx_display.Items.Add(AxetLine2.CallConnectedIDNumber)
     End Sub
     Private Sub axetline2_OnDigitReceived(ByVal sender As Object, ByVal e As AxetTT37.IetLineEvents_OnDigitReceivedEvent) Handles AxetLine2.OnDigitReceived
         lbx_display.Items.Add("Call handle = " & Str(AxetLine2.CallHandle))
         lbx_display.TopIndex = lbx_display.Items.Count - 1
-        lbx_display.Items.Add(Date.Now & ":" & Str(e))
+        lbx_display.Items.Add(Date.Now & ":" & Chr(e.digit))
         lbx_display.TopIndex = lbx_display.Items.Count - 1
     End Sub
     Private Sub axetline2_OnOffering(ByVal sender As Object, ByVal e As AxetTT37.IetLineEvents_OnOfferingEvent) Handles AxetLine2.OnOffering
+        CommandAnswer.Enabled = True
         lbx_display.Items.Add("Phone.DeviceID=" & Str(AxetPhone2.DeviceID))
         lbx_display.Items.Add("Line.phoneID=" & Str(AxetLine2.PhoneID))
         lbx_display.Items.Add(Date.Now & ":" & Str(AxetLine2.CallHandle))

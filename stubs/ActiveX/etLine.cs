@@ -2,9 +2,10 @@
 // line device (0); opened (DeviceActive) it dials CallPhoneNumber and reports the call through its
 // events, one state a turn of its clock (OnCallBegin, dial tone, dialing, proceeding, then
 // OnConnected, or OnBusy when FarEndBusy is set; a number ending in ';' stays dialing), answers an
-// offered call, and hangs up (OnDisconnected, OnIdle, OnCallEnd). The far end is silent, so
-// silence monitoring raises OnSilence once CallMonitorSilenceDuration has gone by. Offer,
-// ReceiveDigits and FarEndBusy act for the far end: a call coming in, digits it sends, a busy line.
+// offered call, and hangs up (OnDisconnected, OnIdle, OnCallEnd). The far end is silent unless
+// FarEndSpeaking, so silence monitoring raises OnSilence once CallMonitorSilenceDuration has gone
+// by. Offer, ReceiveDigits, FarEndBusy and FarEndSpeaking act for the far end: a call coming in,
+// digits it sends, a busy line, speech.
 // Call states, origins, features, disconnect modes and error numbers are TAPI's.
 namespace cyraTia
 {
@@ -49,7 +50,10 @@ namespace cyraTia
 
         public bool WaveRecordAvailable => true;
 
-        public bool PhoneAvailable => true;
+        /// <summary>
+        /// The line's phone device is found through the open line.
+        /// </summary>
+        public bool PhoneAvailable => active;
 
         public int PhoneID => 0;
 
@@ -70,6 +74,10 @@ namespace cyraTia
                 if (value && DeviceID != 0)
                 {
                     Error(BadDeviceId, "LINEERR_BADDEVICEID: no line device " + DeviceID);
+                    return;
+                }
+                if (value == active)
+                {
                     return;
                 }
                 active = value;
@@ -143,6 +151,11 @@ namespace cyraTia
         /// For the far end: a busy line answers the calls dialled.
         /// </summary>
         public bool FarEndBusy { get; set; }
+
+        /// <summary>
+        /// For the far end: it speaks while this is set, so the call is not silent.
+        /// </summary>
+        public bool FarEndSpeaking { get; set; }
 
         protected override bool Running => silenceActive && silence.IsRunning;
 
@@ -262,7 +275,11 @@ namespace cyraTia
 
         protected override void Tick()
         {
-            if (silence.ElapsedMilliseconds >= CallMonitorSilenceDuration)
+            if (FarEndSpeaking)
+            {
+                silence.Restart();
+            }
+            else if (silence.ElapsedMilliseconds >= CallMonitorSilenceDuration)
             {
                 silence.Reset();
                 int handle = call;

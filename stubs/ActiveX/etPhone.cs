@@ -3,7 +3,7 @@
 // or both) and the speakerphone's volume and gain. Opened (DeviceActive) it keeps that state; each
 // change raises its event (OnHandsetHookSwitch, OnSpeakerphoneHookSwitch, OnSpeakerphoneVolume,
 // OnSpeakerphoneGain) and OnPhoneState, with DeviceState the TAPI PHONESTATE_ flag of the change
-// and DeviceStateDetails its new value.
+// and DeviceStateDetails its new value. PressDigit acts for the user: a key pressed on the phone.
 namespace cyraTia
 {
     using System;
@@ -73,6 +73,18 @@ namespace cyraTia
         public int SpeakerphoneGain { get => gain; set => Change(ref gain, value, SpeakerGainState); }
 
         protected override bool Running => false;
+
+        /// <summary>
+        /// For the user: a key of the open phone pressed and released (OnDigitDown, OnDigitUp).
+        /// </summary>
+        public void PressDigit(char digit)
+        {
+            if (active)
+            {
+                Raise(sink => sink.OnDigitDown((short)digit));
+                Raise(sink => sink.OnDigitUp((short)digit));
+            }
+        }
 
         /// <summary>
         /// Setting a hook switch mode puts the switch in it; clearing the mode it is in puts it on

@@ -46,7 +46,8 @@ Public Module TheProgram
         answerer.IsBackground = True
         answerer.Start()
         For wait As Integer = 1 To 300
-            Dim shown = Application.OpenForms.OfType(Of Form1)().FirstOrDefault(Function(f) f.Visible)
+            ' Mono runs Invoke inline until the handle's thread is set, after Form1_Load has run.
+            Dim shown = Application.OpenForms.OfType(Of Form1)().FirstOrDefault(Function(f) f.Visible AndAlso f.InvokeRequired)
             If shown IsNot Nothing Then Return shown
             Thread.Sleep(100)
         Next
