@@ -24,7 +24,7 @@ Public Class LineTests
         Dim start As Integer = OnUI(Function() Main.lbx_display.Items.Count)
         Dim added As Func(Of String()) = Function() Main.lbx_display.Items.Cast(Of Object)().Skip(start).Select(Function(item) item.ToString()).ToArray()
         OnUI(stepDone)
-        WaitFor(Function() added().Any(Function(line) line.EndsWith(last)))
+        Assert.True(WaitFor(Function() added().Any(Function(line) line.EndsWith(last))), "Not logged: " & last)
         Return OnUI(added)
     End Function
 
