@@ -2,6 +2,7 @@ Imports System.Diagnostics
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Text.RegularExpressions
 Imports GarleNix.My
 
 ''' <summary>
@@ -53,7 +54,7 @@ End Class
 ''' </summary>
 <Collection("Program")>
 Public Class EmailTests
-    Implements IClassFixture(Of MailServer)
+    Implements IClassFixture(Of MailServer), IDisposable
 
     Private Const Outtray As String = "C:\dictations\outtray\"
     Private ReadOnly server As MailServer
@@ -72,8 +73,10 @@ Public Class EmailTests
                  settings.RichTextBox_username.Text = MailServer.User
                  settings.RichTextBox13.Text = MailServer.Password
                  settings.RichTextBox6.Text = "Typist <typist@office.example>"
-                 For n As Integer = 1 To 5
-                     CType(settings.Controls.Find("RichTextBox" & n, True).Single(), RichTextBox).Text = $"r{n}@office.example"
+                 Dim n As Integer = 0
+                 For Each recipient In {settings.RichTextBox1, settings.RichTextBox2, settings.RichTextBox3, settings.RichTextBox4, settings.RichTextBox5}
+                     n += 1
+                     recipient.Text = $"r{n}@office.example"
                  Next
                  Main.ComboBox1.Text = "chosen@office.example"
                  Main.cbo_priority.Text = "Normal"
@@ -85,6 +88,16 @@ Public Class EmailTests
              End Sub)
         server.Take()
         TakeSaid()
+    End Sub
+
+    ''' <summary>
+    ''' The registration timer hides the main window behind its notice (Form5) every minute while the copy is
+    ''' unregistered; after each test the notice is answered with its OK button, as a user does.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        OnUI(Sub()
+                 If MyProject.Forms.Form5.Visible Then MyProject.Forms.Form5.OK_Button.PerformClick()
+             End Sub)
     End Sub
 
     ''' <summary>
@@ -161,6 +174,95 @@ Public Class EmailTests
         Dim said As String = TakeSaid()
         Assert.Contains("You are currently using .NET SMTP Wizard", said)
         Assert.Contains("trial version of .NET Encoder Wizard", said)
+    End Sub
+
+    <Fact>
+    Public Sub TheLastItemGoesToTheChosenRecipientFromTheButtonAndTheMenu()
+        Dim data = Dictation("last.wav", 4000)
+        OnUI(Sub()
+                 ' Where stopping a recording or encrypting keeps the last file.
+                 MyProject.Forms.Form2.RichTextBox_lastrecorded.Text = Outtray & "last.wav"
+                 Main.cbo_priority.Text = "Low"
+             End Sub)
+        For Each press As ToolStripItem In {Main.ToolStripButton2, Main.EmailToolStripMenuItem1}
+            Click(press)
+            Dim message As String = server.Take().Single()
+            Assert.Contains("To: <chosen@office.example>" & vbCrLf, message)
+            Assert.Contains("Subject: Dictation Studio, www.product-home.example" & vbCrLf, message)
+            Assert.Contains("X-Priority: 5 (Lowest)" & vbCrLf, message)
+            Assert.Equal(data, Attachment(message, "last.wav"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SeveralItemsGoOneMessageEachToTheChosenRecipient()
+        Dim first = Dictation("several1.wav", 2000), second = Dictation("several2.wav", 2500)
+        OnUI(Sub()
+                 Main.lbx_display2.Items.Clear()
+                 Main.lbx_display2.Items.AddRange({Outtray & "several1.wav", Outtray & "several2.wav"})
+             End Sub)
+        Click(Main.ToolStripButton3)
+        Dim messages As String() = server.Take()
+        Assert.Equal(2, messages.Length)
+        Assert.All(messages, Sub(m) Assert.Contains("To: <chosen@office.example>" & vbCrLf, m))
+        Assert.Equal(first, Attachment(messages.Single(Function(m) m.Contains("several1.wav")), "several1.wav"))
+        Assert.Equal(second, Attachment(messages.Single(Function(m) m.Contains("several2.wav")), "several2.wav"))
+        Assert.Contains("Are you sure you want to email all these files?", TakeSaid())
+    End Sub
+
+    <Fact>
+    Public Sub EncryptAndSendMailsTheEncryptedDictationToRecipient1()
+        Dictation("secret.wav", 3000)
+        SelectItem(Outtray & "secret.wav")
+        Click(Main.ToolStripButton1)
+        Dim message As String = server.Take().Single()
+        Assert.Contains("To: <r1@office.example>" & vbCrLf, message)
+        Assert.Equal(File.ReadAllBytes(Path.Combine(DriveC, "dictations", "outtray", "secret.wav.dsf")), Attachment(message, "secret.wav.dsf"))
+    End Sub
+
+    <Fact>
+    Public Sub TheLogFileGoesToTheLogAddressWithHighPriority()
+        Dim log As String = OnUI(Function()
+                                     Main.lbx_display.Items.Add(Date.Now & ": dictation file opened: C:\dictations\intray\a.wav")
+                                     Return String.Concat(Main.lbx_display.Items.Cast(Of Object)())
+                                 End Function)
+        Click(Main.EmaillogfiletoDictationStudioToolStripMenuItem)
+        Dim message As String = server.Take().Single()
+        Assert.Contains("To: <logfiles@mailhost.example>" & vbCrLf, message)
+        Assert.Contains("Subject: Dictation Studio LogFile" & vbCrLf, message)
+        Assert.Contains("X-Priority: 1 (Highest)" & vbCrLf, message)
+        Dim html As String = message.Substring(message.IndexOf(vbCrLf & vbCrLf, message.IndexOf("text/html")) + 4)
+        html = html.Substring(0, html.IndexOf(vbCrLf & "--")).Replace("=" & vbCrLf, "")
+        Assert.Equal(log, Regex.Replace(html, "=([0-9A-F]{2})", Function(m) ChrW(Convert.ToInt32(m.Groups(1).Value, 16))))
+        Assert.Contains("Logfile successfully sent.", TakeSaid())
+    End Sub
+
+    <Fact>
+    Public Sub AMissingRecipientOrServerSettingGivesTheCodesMessageAndSendsNothing()
+        Dim senders As ToolStripItem() = {Main.Recipient1ToolStripMenuItem, Main.Recipient2ToolStripMenuItem, Main.Recipient3ToolStripMenuItem,
+                                          Main.Recipient4ToolStripMenuItem, Main.Recipient5ToolStripMenuItem, Main.ToolStripButton2, Main.ToolStripButton3}
+        Dim recipient = {"Recipient", "Recipient 2", "Recipient 3", "Recipient 4", "Recipient 5", "Recipient", "Recipient"}
+        ' My.Forms keeps its forms per thread: the program's settings form is reached on its thread.
+        Dim settings = OnUI(Function() MyProject.Forms.Form2)
+        Dim boxes = {settings.RichTextBox1, settings.RichTextBox2, settings.RichTextBox3, settings.RichTextBox4, settings.RichTextBox5}
+        OnUI(Sub()
+                 Array.ForEach(boxes, Sub(b) b.Text = "")
+                 Main.ComboBox1.Text = ""
+             End Sub)
+        For i As Integer = 0 To senders.Length - 1
+            Click(senders(i))
+            Assert.Contains(recipient(i) & " not set. Select in Tools > Settings - Email Tab", TakeSaid())
+        Next
+        OnUI(Sub()
+                 Array.ForEach(boxes, Sub(b) b.Text = "someone@office.example")
+                 Main.ComboBox1.Text = "someone@office.example"
+                 settings.RichTextBox_server.Text = ""
+             End Sub)
+        For Each press As ToolStripItem In senders
+            Click(press)
+            Assert.Contains("Some server settings are missing. Please enter the correct details in Tools > Settings - Email tab", TakeSaid())
+        Next
+        Assert.Empty(server.Take())
     End Sub
 
 End Class
