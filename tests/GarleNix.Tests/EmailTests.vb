@@ -95,9 +95,7 @@ Public Class EmailTests
     ''' unregistered; after each test the notice is answered with its OK button, as a user does.
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        OnUI(Sub()
-                 If MyProject.Forms.Form5.Visible Then MyProject.Forms.Form5.OK_Button.PerformClick()
-             End Sub)
+        CloseNotice()
     End Sub
 
     ''' <summary>

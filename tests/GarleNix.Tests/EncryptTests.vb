@@ -58,11 +58,11 @@ Public Class EncryptTests
     Public Sub TheContextMenuEncryptsTheSelectedFileButNotAnEncryptedOne()
         Dim name As String = Dictation("letter.wav", New Byte(99) {})
         SelectRow(name)
-        OnUI(Sub() UserInput(Main.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(Main.Encrypt)))
+        OnUI(Sub() Fire(Main.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(Main.Encrypt)))
         Assert.True(Written(name & ".dsf", 104))
 
         SelectRow(name & ".dsf")
-        OnUI(Sub() UserInput(Main.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(Main.Encrypt)))
+        OnUI(Sub() Fire(Main.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(Main.Encrypt)))
         Wait(500)
         Assert.False(File.Exists(Path.Combine(DriveC, "dictations", "crypt", "letter.wav.dsf.dsf")))
     End Sub
@@ -108,7 +108,7 @@ Public Class EncryptTests
         OnUI(Sub() Main.FileCrypto3.Encrypt())
         Assert.True(Written(Path.Combine(DriveC, "record2.wav"), 304))
         ' Button3 is hidden (Visible = False in the designer), so PerformClick does nothing; its Click runs the handler.
-        OnUI(Sub() UserInput(Main.Button3, "OnClick", EventArgs.Empty))
+        OnUI(Sub() Fire(Main.Button3, "OnClick", EventArgs.Empty))
         Assert.True(Written(Path.Combine(DriveC, "record3.wav"), 300))
         Assert.Equal(bytes, File.ReadAllBytes(Path.Combine(DriveC, "record3.wav")))
     End Sub

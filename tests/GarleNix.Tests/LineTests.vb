@@ -30,7 +30,7 @@ Public Class LineTests
 
     ''' <summary>Clicks a button of the line panel, shown as a user has it (and Form1 back from Form5's notice).</summary>
     Private Shared Sub Click(button As Button)
-        If Not Main.Visible Then GarleNix.My.MyProject.Forms.Form5.OK_Button.PerformClick()
+        CloseNotice()
         button.Parent.Visible = True
         button.PerformClick()
     End Sub

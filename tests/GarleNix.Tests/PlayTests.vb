@@ -109,7 +109,7 @@ Public Class PlayTests
     Public Sub TheVolumeTrackbarSetsThePlayVolume()
         OnUI(Sub()
                  Main.TrackBar1.Value = 40
-                 UserInput(Main.TrackBar1, "OnScroll", EventArgs.Empty)
+                 Fire(Main.TrackBar1, "OnScroll", EventArgs.Empty)
                  Assert.Equal(40, Main.AxetPlay2.VolumePosition)
                  Assert.Equal(" 40%", Main.lbl_volume.Text)
              End Sub)

@@ -126,14 +126,6 @@ Public Module TheProgram
         CType(dialog.AcceptButton, Button).PerformClick()
     End Sub
 
-    ''' <summary>
-    ''' Runs the toolkit's own step for a user's input that no public member raises: a click on a
-    ''' context menu's item (its menu's OnItemClicked), a trackbar's scroll (OnScroll).
-    ''' </summary>
-    Public Sub UserInput(target As Object, method As String, ParamArray args As Object())
-        target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
-    End Sub
-
     ' Mono's message box draws its text itself; it keeps it in a field.
     Private Function MessageText(box As Form) As String
         Dim field = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -143,7 +135,11 @@ Public Module TheProgram
     ''' <summary>Waits until the start-up timer (Timer2) has made the folders and filled the lists, and the main window is up.</summary>
     Public Sub Ready()
         Assert.True(WaitFor(Function() Not Main.Timer2.Enabled AndAlso Main.DirListBox1.Path <> ""), "start-up did not finish")
-        ' The registration timer hides Form1 behind its notice each minute; close it as a user would.
+        CloseNotice()
+    End Sub
+
+    ''' <summary>The registration timer hides Form1 behind its notice (Form5) each minute: it is closed with its OK button, as a user does.</summary>
+    Public Sub CloseNotice()
         OnUI(Sub()
                  For Each notice As Form5 In Application.OpenForms.OfType(Of Form5)().ToArray()
                      notice.OK_Button.PerformClick()
@@ -151,7 +147,11 @@ Public Module TheProgram
              End Sub)
     End Sub
 
-    ''' <summary>Calls a handler or event raiser that is not public (a timer's Tick, a control's OnDragDrop).</summary>
+    ''' <summary>
+    ''' Calls a handler or event raiser that is not public (a timer's Tick, a control's OnDragDrop), or the
+    ''' toolkit's own step for a user's input that no public member raises (a context menu's OnItemClicked,
+    ''' a trackbar's OnScroll).
+    ''' </summary>
     Public Sub Fire(target As Object, method As String, ParamArray args() As Object)
         target.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Sub
