@@ -127,6 +127,8 @@ Partial Public Class Form1
         AxetRecord2.DeviceActive = False
 
         If CheckBox3.Checked = True Then
+            ' The take's row is selected, as the pause handler does, so that the take is encrypted.
+            lbx_display2.SelectedIndex = lbx_display2.Items.Count - 1
             ToolStripButton5_Click(100, e)
         End If
 
@@ -690,14 +692,14 @@ ErrorHandler:
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
 
         ' FormClosing also closes Form2, Form5 and Form3; Form4 is closed only from this menu
-        ' item.
-        Me.Close()
+        ' item. The main window closes last, so the others are closed while it still stands.
         Form2.Close()
 
         Form3.Close()
         Form4.Close()
 
         Form5.Close()
+        Me.Close()
 
 
     End Sub

@@ -71,6 +71,33 @@ Public Class RecordTests
     End Sub
 
     <Fact>
+    Public Sub AutoEncryptEncryptsTheTakeThatStopEnds()
+        ' An earlier, encrypted dictation is the selected row when recording starts.
+        Dim earlier As String = PlayTests.SilentWav("crypt", "earlier.wav.dsf", 1)
+        OnUI(Sub()
+                 Main.lbx_display2.SelectedIndex = Main.lbx_display2.Items.Add(earlier)
+                 Main.CheckBox3.Checked = True
+             End Sub)
+        Try
+            Dim name As String = StartRecording(Main.ToolStripButton_record)
+            Wait(500)
+            OnUI(Sub() Main.ToolStripButton_stop.PerformClick())
+            Dim take As Byte() = File.ReadAllBytes(name)
+            Assert.True(WaitFor(Function() File.Exists(name & ".dsf") AndAlso New FileInfo(name & ".dsf").Length = (take.Length \ 8 + 1) * 8))
+            File.Delete(name)
+            OnUI(Sub()
+                     Main.lbx_display2.SelectedIndex = Main.lbx_display2.Items.IndexOf(name & ".dsf")
+                     Main.ToolStripButton_openencrypted.PerformClick()
+                 End Sub)
+            Assert.True(WaitFor(Function() File.Exists(name) AndAlso New FileInfo(name).Length = take.Length))
+            Assert.Equal(take, File.ReadAllBytes(name))
+        Finally
+            OnUI(Sub() Main.CheckBox3.Checked = False)
+        End Try
+        Assert.True(WaitFor(Function() Not Main.AxetPlay2.DeviceActive))
+    End Sub
+
+    <Fact>
     Public Sub UnregisteredRecordingStopsAtItsLimitAndShowsForm5()
         Dim name As String = StartRecording(Main.RecordToolStripMenuItem)
         Assert.True(WaitFor(Function() Not Main.AxetRecord2.DeviceActive, 40))

@@ -16,4 +16,28 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AnUnexpectedErrorIsToldAndTheProgramGoesOn()
+        Ready()
+        TakeSaid()
+        ' An error in an event of the program's thread, here a timer's tick.
+        OnUI(Sub()
+                 Dim failing As New Timer With {.Interval = 10, .Enabled = True}
+                 AddHandler failing.Tick, Sub()
+                                              failing.Dispose()
+                                              Throw New InvalidOperationException("unexpected")
+                                          End Sub
+             End Sub)
+        ' Waited for off the program's thread, which a failing handler would end.
+        Dim told As String = ""
+        For tries As Integer = 1 To 100
+            told &= TakeSaid()
+            If told.Contains("Error, please contact support") Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Contains("Error, please contact support", told)
+        Threading.Thread.Sleep(500)
+        Assert.True(Running)
+    End Sub
+
 End Class

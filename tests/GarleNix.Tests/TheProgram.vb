@@ -42,6 +42,8 @@ Public Module TheProgram
         program.IsBackground = True
         program.Start()
         programThread = program
+        ' A run that leaves ExitTests out still ends the program before its domain unloads.
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Quit()
         Dim answerer As New Thread(AddressOf AnswerDialogs)
         answerer.IsBackground = True
         answerer.Start()
@@ -54,12 +56,18 @@ Public Module TheProgram
         Throw New TimeoutException("Form1 was not shown")
     End Function
 
-    ''' <summary>Closes the main window, as a user ends the program, and waits for the program to end.</summary>
-    Public Sub Quit()
-        If Not started.IsValueCreated Then Return
-        Main.BeginInvoke(New Action(AddressOf Main.Close))
-        programThread.Join(30000)
-    End Sub
+    ''' <summary>Whether the program's thread still runs.</summary>
+    Public ReadOnly Property Running As Boolean
+        Get
+            Return programThread.IsAlive
+        End Get
+    End Property
+
+    ''' <summary>Ends the program as a user does, with File > Exit, and tells whether it ended.</summary>
+    Public Function Quit() As Boolean
+        If programThread.IsAlive Then Main.BeginInvoke(New Action(AddressOf Main.ExitToolStripMenuItem.PerformClick))
+        Return programThread.Join(30000)
+    End Function
 
     ''' <summary>Runs a piece of a test on the program's thread and hands its result back.</summary>
     Public Function OnUI(Of T)(work As Func(Of T)) As T
@@ -166,16 +174,3 @@ Public Module TheProgram
     End Function
 
 End Module
-
-''' <summary>Every test class of the program is in this collection, so the program ends after the last.</summary>
-<CollectionDefinition("Program")>
-Public Class ProgramCollection
-    Implements ICollectionFixture(Of ProgramRun)
-End Class
-
-Public Class ProgramRun
-    Implements IDisposable
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Quit()
-    End Sub
-End Class

@@ -29,6 +29,65 @@ Public Class WindowsTests
     End Sub
 
     <Fact>
+    Public Sub TheControllersItemsRecordPlaySkipPauseAndStopTheMainWindowsDictation()
+        Dim controller = OnUI(Function() GarleNix.My.MyProject.Forms.Form3)
+        Dim settings = OnUI(Function() GarleNix.My.MyProject.Forms.Form2)
+        Dim steps As String() = OnUI(Function() {settings.RichTextBox11.Text, settings.RichTextBox12.Text})
+        OnUI(Sub()
+                 settings.RichTextBox11.Text = "5"
+                 settings.RichTextBox12.Text = "2"
+                 Fire(Main, "ShowcontrollerToolStripMenuItem_Click", Main, EventArgs.Empty)
+                 controller.ToolStripButton_record.PerformClick()
+             End Sub)
+        Try
+            Dim take As String = OnUI(Function() Main.AxetRecord2.SourceFileName)
+            Assert.StartsWith("C:\dictations\", take)
+            Wait(600)
+            OnUI(Sub() controller.ToolStripButton_stop.PerformClick())
+            Assert.InRange(cyraTia.Wave.Read(take).Seconds, 0.3, 5)
+            ' The recording's end beep (Beep3, on its OnDone) has played, and its own OnDone come, before the dictation is loaded.
+            Assert.True(WaitFor(Function() Main.AxetPlay2.SourceFileName.EndsWith("Beep3.wav") And Not Main.AxetPlay2.DeviceActive))
+            Wait(200)
+
+            Dim dictation As String = PlayTests.SilentWav("play", "controller.wav", 20)
+            OnUI(Sub()
+                     Main.lbx_display2.SelectedIndex = Main.lbx_display2.Items.Add(dictation)
+                     controller.ToolStripButton_play.PerformClick()
+                 End Sub)
+            Assert.True(WaitFor(Function() Main.AxetPlay2.DeviceActive AndAlso Main.AxetPlay2.PositionSecond > 0.3))
+            OnUI(Sub()
+                     Dim position As Double = Main.AxetPlay2.PositionSecond
+                     controller.ToolStripButton_fastforward.PerformClick()
+                     controller.SkipbackToolStripMenuItem.PerformClick()
+                     Assert.InRange(Main.AxetPlay2.PositionSecond, position + 3, position + 3.3)
+                     controller.PauseToolStripMenuItem.PerformClick()
+                     Assert.False(Main.AxetPlay2.DeviceActive)
+                 End Sub)
+            ' Pause restarts once the position timer has seen the device stopped, as in PlayTests.
+            Wait(400)
+            OnUI(Sub()
+                     controller.ToolStripButton_pause.PerformClick()
+                     Assert.True(Main.AxetPlay2.DeviceActive)
+                     controller.StopToolStripMenuItem.PerformClick()
+                     Assert.False(Main.AxetPlay2.DeviceActive)
+                 End Sub)
+            OnUI(Sub() controller.AboutToolStripMenuItem.PerformClick())
+            Assert.Contains("Dictation Studio, version 1.2 build 103", TakeSaid())
+
+            OnUI(Sub() controller.ShowmainwindowToolStripMenuItem.PerformClick())
+            Assert.True(WaitFor(Function() Main.Visible And Not controller.Visible))
+            Assert.Contains(take, OnUI(Function() Main.lbx_display2.Items.Cast(Of String)().ToArray()))
+        Finally
+            OnUI(Sub()
+                     settings.RichTextBox11.Text = steps(0)
+                     settings.RichTextBox12.Text = steps(1)
+                     Main.Show()
+                     controller.Hide()
+                 End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MiniNormalTransparentAndHideAllWindows()
         ' The Window menu's items are disabled in the designer; these are their handlers.
         OnUI(Sub()

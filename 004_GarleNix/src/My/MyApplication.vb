@@ -33,7 +33,7 @@ err:
 
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
             MsgBox("Error, please contact support. You may need to register certain system files to continue. Please read the FAQ at www.support.example. Details: " & Err.Description)
-            Resume Next
+            e.ExitApplication = False
         End Sub
 
         Protected Overrides Sub Finalize()
