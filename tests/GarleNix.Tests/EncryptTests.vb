@@ -29,7 +29,7 @@ Public Class EncryptTests
     End Sub
 
     ''' <summary>Waits until the encryption thread has written the whole of a file (DES pads to 8 bytes).</summary>
-    Private Shared Function Written(name As String, length As Integer) As Boolean
+    Friend Shared Function Written(name As String, length As Integer) As Boolean
         Return WaitFor(Function() File.Exists(name) AndAlso New FileInfo(name).Length = length)
     End Function
 
