@@ -93,10 +93,11 @@ Partial Public Class Form1
         ToolStripButton_record.ForeColor = Color.Black
         ToolStripButton_record.Text = "off"
 
-        ' Clearing the saved pause position makes the next play click start fresh instead of
-        ' resuming.
+        ' Clearing the saved pause position and the pause makes the next play click start fresh
+        ' instead of resuming, with tmr_ontop no longer holding the progress bar.
         TextBox2.Text = ""
         PAUSEPROGRESS = 0
+        PAUSESTATUS = False
         PAUSENUMBER = 0
 
         Me.PictureBox1.Visible = False

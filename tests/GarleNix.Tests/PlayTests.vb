@@ -86,6 +86,16 @@ Public Class PlayTests
         OnUI(Sub() Main.ToolStripButton_stop.PerformClick())
         Assert.False(OnUI(Function() Main.AxetPlay2.DeviceActive))
         Assert.Equal("", OnUI(Function() Main.TextBox2.Text))
+
+        ' Stop ends the pause too: the next play's progress is not held at the pause's by tmr_ontop.
+        OnUI(Sub() Main.ToolStripButton_play.PerformClick())
+        Assert.True(WaitFor(Function() Main.AxetPlay2.PositionSecond >= 0.5))
+        OnUI(Sub()
+                 Fire(Main, "Timer1_Tick", Main, EventArgs.Empty)
+                 Fire(Main, "tmr_ontop_Tick", Main, EventArgs.Empty)
+                 Assert.InRange(Main.ToolStripProgressBar1.Value, 1, 10)
+                 Main.ToolStripButton_stop.PerformClick()
+             End Sub)
     End Sub
 
     <Fact>
