@@ -123,14 +123,6 @@ Public Class EmailTests
         Return data
     End Function
 
-    ''' <summary>Lists a file in the dictations list and selects it, as a user picks it there.</summary>
-    Private Shared Sub SelectItem(file As String)
-        OnUI(Sub()
-                 Main.lbx_display2.Items.Add(file)
-                 Main.lbx_display2.SelectedIndex = Main.lbx_display2.Items.Count - 1
-             End Sub)
-    End Sub
-
     Private Shared Sub Click(item As ToolStripItem)
         OnUI(Sub() item.PerformClick())
     End Sub
@@ -144,7 +136,7 @@ Public Class EmailTests
     <Fact>
     Public Sub EachRecipientMenuSendsTheSelectedDictationWithThePriorityAndReceiptChosen()
         Dim data = Dictation("recipients.wav", 5000)
-        SelectItem(Outtray & "recipients.wav")
+        EncryptTests.SelectRow(Outtray & "recipients.wav")
         Dim menus = {Main.Recipient1ToolStripMenuItem, Main.Recipient2ToolStripMenuItem, Main.Recipient3ToolStripMenuItem,
                      Main.Recipient4ToolStripMenuItem, Main.Recipient5ToolStripMenuItem}
         Dim priorities = {"High", "Low", "Normal", "High", "Low"}
@@ -211,7 +203,7 @@ Public Class EmailTests
     <Fact>
     Public Sub EncryptAndSendMailsTheEncryptedDictationToRecipient1()
         Dictation("secret.wav", 3000)
-        SelectItem(Outtray & "secret.wav")
+        EncryptTests.SelectRow(Outtray & "secret.wav")
         Click(Main.ToolStripButton1)
         Dim message As String = server.Take().Single()
         Assert.Contains("To: <r1@office.example>" & vbCrLf, message)

@@ -20,7 +20,7 @@ Public Class EncryptTests
     End Function
 
     ''' <summary>Adds a file to the list and selects it, as a click on its row does.</summary>
-    Private Shared Sub SelectRow(name As String)
+    Friend Shared Sub SelectRow(name As String)
         OnUI(Sub()
                  Dim row As Integer = Main.lbx_display2.Items.IndexOf(name)
                  If row < 0 Then row = Main.lbx_display2.Items.Add(name)
