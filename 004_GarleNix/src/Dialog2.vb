@@ -1,5 +1,5 @@
 ''' <summary>
-''' No click handlers here; Enter and Escape trigger OK and Cancel.
+''' No click handlers here: OK and Cancel close the dialog with their DialogResult; Enter and Escape press them.
 ''' </summary>
 Public Class Dialog2
 

@@ -92,15 +92,15 @@ Partial Public Class Form1
         Dim hour As String
         Dim minutes As String
         Dim seconds As String
-        ' These slices assume Now formats as zero-padded month/day/four-digit year with time, e.g.
-        ' "03/07/2024 09:15:42" gives "03", "07", "24", "09", "15", "42". Another culture's format
-        ' or unpadded values shift every slice.
-        month = Mid$(Now, 1, 2)
-        day = Mid$(Now, 4, 2)
-        year = Mid$(Now, 9, 2)
-        hour = Mid$(Now, 12, 2)
-        minutes = Mid$(Now, 15, 2)
-        seconds = Mid$(Now, 18, 2)
+        ' The slices read Now as zero-padded month/day/four-digit year with time, whatever the
+        ' culture, e.g. "03/07/2024 09:15:42" gives "03", "07", "24", "09", "15", "42".
+        Dim stamp As String = Now.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+        month = Mid$(stamp, 1, 2)
+        day = Mid$(stamp, 4, 2)
+        year = Mid$(stamp, 9, 2)
+        hour = Mid$(stamp, 12, 2)
+        minutes = Mid$(stamp, 15, 2)
+        seconds = Mid$(stamp, 18, 2)
 
         Dim currentfiletitle As String
         currentfiletitle = month & "_" & day & "_" & year & "_" & hour & minutes

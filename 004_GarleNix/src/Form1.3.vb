@@ -163,7 +163,8 @@ Partial Public Class Form1
             TextBox2.Text = ""
 
             Me.lbx_display.TopIndex = Me.lbx_display.Items.Count - 1
-
+            ' As in the play handler, a restart ends here, so the pause below does not follow it.
+            Exit Sub
         End If
 
 
@@ -211,13 +212,12 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
 
-        ' Clearing the name first means a cancelled dialog leaves an empty name rather than the
-        ' previous selection.
+        ' A cancelled dialog opens nothing.
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = "c:\dictations"
 
         OpenFileDialog1.Filter = "wav files (*.wav)|*.wav|All files (*.*)|*.*"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         'set play device with specified file
 
@@ -236,7 +236,7 @@ ErrorHandler:
         lbx_display2.Items.Add(OpenFileDialog1.FileName)
 
         ' FileNames(0) is the same file added just above, so the loop starts at 1. With a single
-        ' or cancelled selection it runs zero times.
+        ' selection it runs zero times.
         For n = 1 To OpenFileDialog1.FileNames.Length - 1
             lbx_display2.Items.Add(OpenFileDialog1.FileNames(n))
         Next
@@ -410,6 +410,8 @@ ErrorHandler:
             Else
 
                 'If you get here, you weren't able to send the message.
+                SmtpWizardUC1.Disconnect()
+                MsgBox("Message not sent.", MsgBoxStyle.Information)
             End If
 
         End If
@@ -418,8 +420,9 @@ ErrorHandler:
 
         Exit Sub
 ' Any failure, including an address that fails to parse, lands here; only the description is
-' logged.
+' logged, and a connection that is open is closed.
 ErrorHandler:
+        SmtpWizardUC1.Disconnect()
         MsgBox("Message not sent.", MsgBoxStyle.Information)
         lbx_display.Items.Add(Err.Description)
         Me.lbx_display.TopIndex = Me.lbx_display.Items.Count - 1

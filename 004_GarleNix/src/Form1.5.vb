@@ -76,6 +76,9 @@ Partial Public Class Form1
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
 
                 SmtpWizardUC1.Disconnect()
+            Else
+                SmtpWizardUC1.Disconnect()
+                MsgBox("Email not processed.", MsgBoxStyle.Exclamation)
             End If
         End If
 
@@ -85,6 +88,7 @@ Partial Public Class Form1
         Exit Sub
 
 ErrorHandler:
+        SmtpWizardUC1.Disconnect()
         MsgBox("Email not processed.", MsgBoxStyle.Exclamation)
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
@@ -235,6 +239,9 @@ ErrorHandler:
 
                         lbx_display.TopIndex = lbx_display.Items.Count - 1
                         SmtpWizardUC1.Disconnect()
+                    Else
+                        SmtpWizardUC1.Disconnect()
+                        MsgBox("Email not processed.", MsgBoxStyle.Exclamation)
                     End If
                 End If
                 ToolStripProgressBar1.Value = 0

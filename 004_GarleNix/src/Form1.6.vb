@@ -48,11 +48,11 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         Dim strPath As String
         strPath = "C:\dictations"
-        ' CreateDirectory does nothing if the folder already exists. Any error is ignored, since
-        ' the handler is empty.
+        ' CreateDirectory does nothing if the folder already exists. An error is logged.
         Directory.CreateDirectory(strPath)
         Exit Sub
 ErrorHandler:
+        lbx_display.Items.Add(Err.Description)
     End Sub
 
     Private Sub Button5_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -114,12 +114,15 @@ ErrorHandler:
             If SmtpWizardUC1.SendMessage(objMessage) Then
                 MessageBox.Show("Logfile successfully sent.")
                 SmtpWizardUC1.Disconnect()
+            Else
+                SmtpWizardUC1.Disconnect()
             End If
         End If
         ' The bar is reset after the send attempt, whether or not the send succeeded.
         ToolStripProgressBar1.Value = 0
         Exit Sub
 ErrorHandler:
+        SmtpWizardUC1.Disconnect()
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
     End Sub
@@ -279,13 +282,17 @@ ErrorHandler:
                 SmtpWizardUC1.Disconnect()
                 lbx_display.Items.Add("Dictation file successfully sent to " & TOPATH)
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
+            Else
+                SmtpWizardUC1.Disconnect()
+                MsgBox("Message not sent.", MsgBoxStyle.Information)
             End If
         End If
         ToolStripProgressBar1.Value = 0
         Exit Sub
 ErrorHandler:
-        ' Any error in this sub shows the "not sent" box and logs the error text, even after a
-        ' partial send.
+        ' Any error in this sub closes an open connection, shows the "not sent" box and logs the
+        ' error text, even after a partial send.
+        SmtpWizardUC1.Disconnect()
         MsgBox("Message not sent.", MsgBoxStyle.Information)
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
@@ -393,11 +400,15 @@ ErrorHandler:
                 SmtpWizardUC1.Disconnect()
                 lbx_display.Items.Add("Dictation file successfully sent to " & TOPATH)
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
+            Else
+                SmtpWizardUC1.Disconnect()
+                MsgBox("Message not sent.", MsgBoxStyle.Information)
             End If
         End If
         ToolStripProgressBar1.Value = 0
         Exit Sub
 ErrorHandler:
+        SmtpWizardUC1.Disconnect()
         MsgBox("Message not sent.", MsgBoxStyle.Information)
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
@@ -528,7 +539,7 @@ ErrorHandler:
         OpenFileDialog1.InitialDirectory = "c:\dictations\todo"
         OpenFileDialog1.Filter = "wav files (*.wav)|*.wav|All files (*.*)|*.*"
 
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         AxetPlay2.SourceFileName = OpenFileDialog1.FileName
         ToolStripStatusLabel1.Text = OpenFileDialog1.FileName
@@ -609,11 +620,10 @@ ErrorHandler:
         Next
         ' Form2's rich text box is used to write the file. Its text is replaced with the log.
         Form2.RichTextBox_logfile.Text = lbx_text
-        ' RichTextBox.SaveFile with only a path writes rich text format, so this .txt file holds
-        ' RTF markup rather than plain text.
-        Form2.RichTextBox_logfile.SaveFile("C:\dictationstudiologfile.txt")
+        ' The .txt file is written as plain text.
+        Form2.RichTextBox_logfile.SaveFile("C:\dictationstudiologfile.txt", RichTextBoxStreamType.PlainText)
         Form2.RichTextBox_logfile.Text = lbx_text
-        Form2.RichTextBox_logfile.SaveFile("C:\dictationstudiologfile.txt")
+        Form2.RichTextBox_logfile.SaveFile("C:\dictationstudiologfile.txt", RichTextBoxStreamType.PlainText)
         MsgBox("Log file saved to C:\dictationstudiologfile.txt")
         Exit Sub
 ErrorHandler:

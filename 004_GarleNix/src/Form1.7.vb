@@ -30,13 +30,11 @@ ERR_Handler:
 
     Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
         On Error GoTo ERR_Handler
-        ' Clearing the name first means a cancelled dialog leaves an empty string. The steps below
-        ' run either way and carry that empty name into the player, status bar, lists and
-        ' ACTIVEFILENAME.
+        ' A cancelled dialog opens nothing.
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.InitialDirectory = "c:\dictations\intray"
         OpenFileDialog1.Filter = "All files (*.*)|*.*|All files (*.*)|*.*"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         'files may be in any format that Windows Media Player can handle
 
         AxetPlay2.SourceFileName = OpenFileDialog1.FileName
@@ -77,7 +75,7 @@ ERR_Handler:
         ' Same flow as the in-tray handler, starting in the out-tray folder with a doc/wav filter.
         OpenFileDialog1.InitialDirectory = "c:\dictations\outtray"
         OpenFileDialog1.Filter = "doc files (*.doc)|*.doc|wav files (*.wav)|*.wav|All files (*.*)|*.*"
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         'files may be in various formats
         AxetPlay2.SourceFileName = OpenFileDialog1.FileName
         ToolStripStatusLabel1.Text = OpenFileDialog1.FileName
@@ -282,15 +280,16 @@ ERR_Handler:
             Next counter1
             ' Repaints the form before the blocking send.
             Me.Update()
-            ' If Connect or SendMessage returns False, control goes straight to resetting the
-            ' progress bar, with nothing shown or logged.
+            ' If SendMessage returns False, the connection is closed and the user told.
             If SmtpWizardUC1.SendMessage(msg) Then
 
                 MessageBox.Show("Dictation file successfully sent!")
                 SmtpWizardUC1.Disconnect()
                 lbx_display.Items.Add("Dictation file successfully sent to " & EmailAddress)
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
-
+            Else
+                SmtpWizardUC1.Disconnect()
+                MsgBox("Message not sent.", MsgBoxStyle.Information)
             End If
         End If
         ToolStripProgressBar1.Value = 0
@@ -299,6 +298,7 @@ ERR_Handler:
 ' Any runtime error in the steps above lands here: a short notice to the user, with the details in
 ' the log.
 ERR_handler:
+        SmtpWizardUC1.Disconnect()
         MsgBox("Message not sent.", MsgBoxStyle.Information)
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
@@ -370,13 +370,16 @@ ERR_handler:
                 SmtpWizardUC1.Disconnect()
                 lbx_display.Items.Add("Dictation file successfully sent to " & EmailAddress)
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
-
+            Else
+                SmtpWizardUC1.Disconnect()
+                MsgBox("Message not sent.", MsgBoxStyle.Information)
             End If
         End If
         ToolStripProgressBar1.Value = 0
 
         Exit Sub
 ERR_handler:
+        SmtpWizardUC1.Disconnect()
         MsgBox("Message not sent.", MsgBoxStyle.Information)
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
@@ -512,22 +515,22 @@ ERR_Handler:
     End Sub
 
     Private Sub ContextMenuStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
-        ' The extension is the last three characters, compared case-sensitively. "x.docx" yields
-        ' "ocx" and "A.WAV" yields "WAV", so neither matches.
+        ' The extension is the last three characters, in any case. "x.docx" yields "ocx", so it
+        ' does not match.
         If e.ClickedItem.Text = "Open" Then
             ' This error handler is armed only when the Open branch runs. The Delete, Encrypt and
             ' Decrypt branches execute without it.
             On Error GoTo ERR_Handler
             ' With no row selected, SelectedIndex is -1 and the lookup throws, which lands in the
             ' handler below.
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "wav" Then AxetPlay2.DeviceActive = False : Form4.Show()
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "txt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "doc" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "odt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "rtf" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "ppt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "xls" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "dsf" Then MsgBox("This is a protected, encrypted file. You need to decrypt to open.", MsgBoxStyle.Information)
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "wav" Then AxetPlay2.DeviceActive = False : Form4.Show()
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "txt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "doc" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "odt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "rtf" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "ppt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "xls" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "dsf" Then MsgBox("This is a protected, encrypted file. You need to decrypt to open.", MsgBoxStyle.Information)
         End If
         If e.ClickedItem.Text = "Delete (remove from list)" Then
             RemovefromlistToolStripMenuItem_Click(100, e)

@@ -709,7 +709,7 @@ Partial Class Form1
         '
         Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SkipbackToolStripMenuItem, Me.SkipforwardToolStripMenuItem, Me.PauseToolStripMenuItem, Me.PlayToolStripMenuItem, Me.PauserecordToolStripMenuItem, Me.StopToolStripMenuItem, Me.RecordToolStripMenuItem})
         Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
-        Me.EditToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F9
+        Me.EditToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.EditToolStripMenuItem.Text = "Edit"
         '
         'SkipbackToolStripMenuItem

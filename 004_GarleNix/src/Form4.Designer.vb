@@ -353,7 +353,7 @@ Partial Class Form4
         '
         Me.EditToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SkipbackToolStripMenuItem, Me.SkipforwardToolStripMenuItem, Me.PlaypauseToolStripMenuItem, Me.PauseToolStripMenuItem, Me.PlayslowToolStripMenuItem, Me.StopToolStripMenuItem})
         Me.EditToolStripMenuItem.Name = "EditToolStripMenuItem"
-        Me.EditToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F9
+        Me.EditToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.None
         Me.EditToolStripMenuItem.Text = "Edit"
         '
         'SkipbackToolStripMenuItem

@@ -4,7 +4,8 @@ Imports AxWMPLib
 Public Class Form4
     Dim AUTOPAUSE As Boolean
     Dim COUNTER1 As Double
-    Dim ACTIVATEDCOUNTER As Integer
+    ' Starts at 1, so the activation that follows Load's playback keeps it playing (2).
+    Dim ACTIVATEDCOUNTER As Integer = 1
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         AxWindowsMediaPlayer1.Ctlcontrols.play()
@@ -112,6 +113,7 @@ err1:
         If AUTOPAUSE = True Then
             AUTOPAUSE = False
             cmd_autopause.Text = "Enable"
+            Exit Sub
         End If
 
         If AUTOPAUSE = False Then

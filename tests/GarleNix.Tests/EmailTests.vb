@@ -11,7 +11,7 @@ Imports GarleNix.My
 Public NotInheritable Class MailServer
     Implements IDisposable
 
-    Public Const User As String = "dictation", Password As String = "s3cret"
+    Public Const User As String = "dictation", Password As String = "s3cret", Refused As String = "refused@office.example"
     Public ReadOnly Port As Integer
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "smtp_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly node As Process
@@ -26,7 +26,7 @@ Public NotInheritable Class MailServer
             dir = Path.GetDirectoryName(dir.TrimEnd("/"c))
         Loop
         Dim script As String = Path.Combine(dir, "stubs", "smtp-server", "server.js")
-        node = Process.Start(New ProcessStartInfo("node", $"""{script}"" {Port} ""{Folder}"" {User} {Password}") With
+        node = Process.Start(New ProcessStartInfo("node", $"""{script}"" {Port} ""{Folder}"" {User} {Password} {Refused}") With
             {.UseShellExecute = False, .RedirectStandardOutput = True})
         If node.StandardOutput.ReadLine() <> "listening" Then Throw New InvalidOperationException("the SMTP server did not start")
     End Sub
@@ -225,6 +225,30 @@ Public Class EmailTests
         html = html.Substring(0, html.IndexOf(vbCrLf & "--")).Replace("=" & vbCrLf, "")
         Assert.Equal(log, Regex.Replace(html, "=([0-9A-F]{2})", Function(m) ChrW(Convert.ToInt32(m.Groups(1).Value, 16))))
         Assert.Contains("Logfile successfully sent.", TakeSaid())
+    End Sub
+
+    <Fact>
+    Public Sub ARefusedRecipientIsToldAndTheConnectionClosed()
+        Dictation("refused.wav", 1000)
+        OnUI(Sub() Main.lbx_display2.Items.Clear())
+        EncryptTests.SelectRow(Outtray & "refused.wav")
+        Dim settings = OnUI(Function() MyProject.Forms.Form2)
+        OnUI(Sub()
+                 For Each box In {settings.RichTextBox1, settings.RichTextBox2, settings.RichTextBox3, settings.RichTextBox4, settings.RichTextBox5}
+                     box.Text = MailServer.Refused
+                 Next
+                 Main.ComboBox1.Text = MailServer.Refused
+                 settings.RichTextBox_lastrecorded.Text = Outtray & "refused.wav"
+             End Sub)
+        Dim socket = GetType(ZalviTix.SMTPWizard.SMTPWizardUC).GetField("pSocket", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each press As ToolStripItem In {Main.Recipient1ToolStripMenuItem, Main.Recipient2ToolStripMenuItem, Main.Recipient3ToolStripMenuItem,
+                                            Main.Recipient4ToolStripMenuItem, Main.Recipient5ToolStripMenuItem, Main.ToolStripButton2, Main.ToolStripButton3}
+            Click(press)
+            Assert.Contains(If(press.Name.StartsWith("Recipient"), "Message not sent.", "Email not processed."), TakeSaid())
+            Dim client = CType(socket.GetValue(Main.SmtpWizardUC1), TcpClient)
+            Assert.True(client.Client Is Nothing OrElse Not client.Client.Connected, press.Name)
+        Next
+        Assert.Empty(server.Take())
     End Sub
 
     <Fact>

@@ -73,11 +73,13 @@ Public Class PlayTests
         Assert.Equal("", OnUI(Function() Main.TextBox2.Text))
 
         Wait(400)
-        OnUI(Sub() Main.ToolStripButton_pause.PerformClick())
-        Assert.False(OnUI(Function() Main.AxetPlay2.DeviceActive))
-        paused = OnUI(Function() Val(Main.TextBox2.Text))
-        Wait(400)
-        OnUI(Sub() Main.PauseToolStripMenuItem.PerformClick())
+        OnUI(Sub()
+                 Main.ToolStripButton_pause.PerformClick()
+                 Assert.False(Main.AxetPlay2.DeviceActive)
+                 paused = Val(Main.TextBox2.Text)
+                 ' Restarted before the position timer ticks again.
+                 Main.PauseToolStripMenuItem.PerformClick()
+             End Sub)
         Assert.True(OnUI(Function() Main.AxetPlay2.DeviceActive))
         Assert.InRange(OnUI(Function() Main.AxetPlay2.PositionSecond), paused - restart, paused - restart + 0.3)
         OnUI(Sub() Main.ToolStripButton_play.PerformClick())
@@ -123,6 +125,21 @@ Public Class PlayTests
                  Assert.Equal(40, Main.AxetPlay2.VolumePosition)
                  Assert.Equal(" 40%", Main.lbl_volume.Text)
              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ACancelledOpenDialogOpensNothing()
+        Dim state As Func(Of String) = Function() String.Join("|", Main.lbx_display2.Items.Count, Main.ToolStripStatusLabel1.Text, Main.AxetPlay2.SourceFileName)
+        Answer = DialogResult.Cancel
+        Try
+            For Each button As ToolStripItem In {Main.OpenToolStripMenuItem, Main.ToolStripButton9, Main.ToolStripButton10}
+                Dim before As String = OnUI(state)
+                OnUI(Sub() button.PerformClick())
+                Assert.Equal(before, OnUI(state))
+            Next
+        Finally
+            Answer = DialogResult.OK
+        End Try
     End Sub
 
     <Fact>

@@ -21,7 +21,13 @@ Public Class RecordTests
 
     Private Function StartRecording(click As ToolStripItem) As String
         Dim before As Date = Date.Now
-        OnUI(Sub() click.PerformClick())
+        ' The names do not depend on the culture's date and time format.
+        OnUI(Sub()
+                 Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                 Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ja-JP")
+                 click.PerformClick()
+                 Threading.Thread.CurrentThread.CurrentCulture = culture
+             End Sub)
         Dim after As Date = Date.Now
         Dim name As String = OnUI(Function() Main.AxetRecord2.SourceFileName)
         Dim expected = {before, after}.Select(Function(t) "C:\dictations\default\" & t.ToString("MM_dd_yy") & "\default_" & OnUI(Function() Form2.RichTextBox_locat.Text) & "_" &

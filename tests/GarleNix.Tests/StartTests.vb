@@ -36,8 +36,27 @@ Public Class StartTests
             Threading.Thread.Sleep(100)
         Next
         Assert.Contains("Error, please contact support", told)
+        Assert.Contains("Details: unexpected", told)
         Threading.Thread.Sleep(500)
         Assert.True(Running)
+    End Sub
+
+    <Fact>
+    Public Sub ASecondStartPausesThroughTheSignalSavedWithTheSettings()
+        Ready()
+        Dim signal As String = IO.Path.Combine(DriveC, "Program Files", "EVBENOR Dictate", "Settings", "dictationemail888.txt")
+        Dim settings = OnUI(Function() GarleNix.My.MyProject.Forms.Form2)
+        ' The single-instance start hands a second start to this copy as this event.
+        Dim saved As String = OnUI(Function()
+                                       Dim second As New ApplicationServices.StartupNextInstanceEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({}), False)
+                                       Fire(GarleNix.My.MyProject.Application, "MyApplication_StartupNextInstance", Nothing, second)
+                                       Return IO.File.ReadAllText(signal)
+                                   End Function)
+        Assert.Contains("paused", saved)
+        ' The main window's timer pauses on it, launches the word processor, and saves the signal as handled.
+        Assert.True(WaitFor(Function() settings.RichTextBox_pause.Text = "returned"))
+        Assert.Contains("returned", IO.File.ReadAllText(signal))
+        OnUI(Sub() Main.ToolStripButton_stop.PerformClick())
     End Sub
 
 End Class

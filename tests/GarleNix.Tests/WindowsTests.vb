@@ -63,8 +63,6 @@ Public Class WindowsTests
                      controller.PauseToolStripMenuItem.PerformClick()
                      Assert.False(Main.AxetPlay2.DeviceActive)
                  End Sub)
-            ' Pause restarts once the position timer has seen the device stopped, as in PlayTests.
-            Wait(400)
             OnUI(Sub()
                      controller.ToolStripButton_pause.PerformClick()
                      Assert.True(Main.AxetPlay2.DeviceActive)
@@ -131,6 +129,9 @@ Public Class WindowsTests
         Dim player = OnUI(Function() GarleNix.My.MyProject.Forms.Form4)
         Try
             Assert.True(WaitFor(Function() player.Visible))
+            ' The player opens playing, through the activation that follows its Load (which Xvfb, having no window manager, does not give).
+            OnUI(Sub() Fire(player, "OnActivated", EventArgs.Empty))
+            Assert.Equal("playing", OnUI(Function() player.lbl_media_counter.Text))
             OnUI(Sub()
                      Assert.Empty(Main.lbx_display.Items.Cast(Of String)().Where(Function(line) line.Contains("cannot be played")))
                      Dim controls = player.AxWindowsMediaPlayer1.Ctlcontrols
@@ -160,14 +161,19 @@ Public Class WindowsTests
     End Sub
 
     <Fact>
-    Public Sub DialogTwoOpensFromTheShowButtonAndCancelClosesIt()
+    Public Sub DialogTwoOpensFromTheShowButtonAndOKOrCancelClosesIt()
         ' Answer None leaves the dialog to the test; cmd_showword is hidden in the designer, so its handler:
         Answer = DialogResult.None
         Try
-            Main.BeginInvoke(New Action(Sub() Fire(Main, "cmd_showword_Click", Main, EventArgs.Empty)))
-            Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of Dialog2)().Any(Function(shown) shown.Visible)))
-            OnUI(Sub() Application.OpenForms.OfType(Of Dialog2)().Single().Cancel_Button.PerformClick())
-            Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of Dialog2)().Any()))
+            For Each ok As Boolean In {True, False}
+                Main.BeginInvoke(New Action(Sub() Fire(Main, "cmd_showword_Click", Main, EventArgs.Empty)))
+                Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of Dialog2)().Any(Function(shown) shown.Visible)))
+                OnUI(Sub()
+                         Dim dialog = Application.OpenForms.OfType(Of Dialog2)().Single()
+                         Call If(ok, dialog.OK_Button, dialog.Cancel_Button).PerformClick()
+                     End Sub)
+                Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of Dialog2)().Any()), If(ok, "OK", "Cancel"))
+            Next
         Finally
             Answer = DialogResult.OK
         End Try

@@ -8,8 +8,8 @@ Namespace My
 
             Form2.RichTextBox_pause.Text = "paused"
             ' Runs in the first copy on a second launch; the saved text is the shared pause
-            ' signal.
-            Form2.RichTextBox_pause.SaveFile("C:/dictationemail888.txt")
+            ' signal, in the settings file that Form2 reads it from.
+            Form2.RichTextBox_pause.SaveFile("C:\Program Files\EVBENOR Dictate\Settings\dictationemail888.txt")
 
         End Sub
 
@@ -32,7 +32,7 @@ err:
         End Sub
 
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
-            MsgBox("Error, please contact support. You may need to register certain system files to continue. Please read the FAQ at www.support.example. Details: " & Err.Description)
+            MsgBox("Error, please contact support. You may need to register certain system files to continue. Please read the FAQ at www.support.example. Details: " & e.Exception.Message)
             e.ExitApplication = False
         End Sub
 
