@@ -31,6 +31,7 @@ namespace DrasaRel.CryptographyLib
 			dlg.SetRegisteredValues(1);
 			
 			dlg.ShowDialog();
+			dlg.Dispose();
 		}
 	}
 
@@ -118,7 +119,7 @@ namespace DrasaRel.CryptographyLib
 
 		~FileCrypto()
 		{
-			Dispose();
+			Dispose(false);
 		}
 
 
@@ -242,7 +243,11 @@ namespace DrasaRel.CryptographyLib
 				{
 					SetKeyIV();
 
-					int   threadId  = processThread.Add(new Thread(new ThreadStart(EncryptFile)));
+					// The thread works with this call's values, which a later call may change before it starts
+					string inFile = inFileName, outFile = outFileName;
+					EncryptionAlgorithm alg = algorithm;
+					byte[] k = key, v = iv;
+					int   threadId  = processThread.Add(new Thread(() => EncryptFile(inFile, outFile, alg, k, v)));
 					Thread thread = (Thread)processThread[threadId];
 					thread.IsBackground = true;
 					thread.Start();
@@ -276,7 +281,11 @@ namespace DrasaRel.CryptographyLib
 				{
 					SetKeyIV();
 
-					int   threadId  = processThread.Add(new Thread(new ThreadStart(DecryptFile)));
+					// The thread works with this call's values, which a later call may change before it starts
+					string inFile = inFileName, outFile = outFileName;
+					EncryptionAlgorithm alg = algorithm;
+					byte[] k = key, v = iv;
+					int   threadId  = processThread.Add(new Thread(() => DecryptFile(inFile, outFile, alg, k, v)));
 					Thread thread = (Thread)processThread[threadId];
 					thread.IsBackground = true;
 					thread.Start();
@@ -293,15 +302,15 @@ namespace DrasaRel.CryptographyLib
 #region private methods
 
 		/// <summary>
-		/// Performs the actual file encryption
+		/// Performs the actual file encryption with the names, algorithm, key and IV given to it
 		/// </summary>
-		private void EncryptFile()
+		private void EncryptFile(string inFileName, string outFileName, EncryptionAlgorithm algorithm, byte[] key, byte[] iv)
 		{
 			#region buffer size
 			
-			string		inFile =	InFileName; 
+			string		inFile =	inFileName; 
 			int			buffSize =	4096;
-			string		outFile = OutFileName;
+			string		outFile = outFileName;
 			byte[]		buffbin = new byte[buffSize];
 
 			long		numBytes = 0;
@@ -316,12 +325,12 @@ namespace DrasaRel.CryptographyLib
 			
 			try
 			{
-				sAlg = GetEncryptionClass();
+				sAlg = GetEncryptionClass(algorithm);
 
 				// Rijndael requires the block size to be the same as the byte array
 				if (algorithm == EncryptionAlgorithm.Rijndael)
 				{
-					sAlg.BlockSize = IV.Length * 8;
+					sAlg.BlockSize = iv.Length * 8;
 				}
 
 				ict = sAlg.CreateEncryptor(key, iv);
@@ -406,7 +415,8 @@ namespace DrasaRel.CryptographyLib
 			}
 			catch   
 			{
-				throw; 
+				// A failure (a locked or full output file, a wrong password) ends the thread with no
+				// FileComplete; an exception left unhandled here would end the whole program.
 			}
 			finally 
 			{
@@ -418,15 +428,15 @@ namespace DrasaRel.CryptographyLib
 		}
 
 		/// <summary>
-		/// Performs the actual file decryption
+		/// Performs the actual file decryption with the names, algorithm, key and IV given to it
 		/// </summary>
-		private void DecryptFile()
+		private void DecryptFile(string inFileName, string outFileName, EncryptionAlgorithm algorithm, byte[] key, byte[] iv)
 		{
 			#region buffer size
 			
-			string		inFile = InFileName; 
+			string		inFile = inFileName; 
 			int			buffSize = 4096;
-			string		outFile = OutFileName;
+			string		outFile = outFileName;
 			byte[]		buffbin = new byte[buffSize];
 
 			long		numBytes = 0;
@@ -441,12 +451,12 @@ namespace DrasaRel.CryptographyLib
 			
 			try
 			{
-				sAlg = GetEncryptionClass();
+				sAlg = GetEncryptionClass(algorithm);
 
 				// Rijndael requires the block size to be the same as the byte array
 				if (algorithm == EncryptionAlgorithm.Rijndael)
 				{
-					sAlg.BlockSize = IV.Length * 8;
+					sAlg.BlockSize = iv.Length * 8;
 				}
 
 				ict = sAlg.CreateDecryptor(key, iv);
@@ -527,7 +537,8 @@ namespace DrasaRel.CryptographyLib
 			}
 			catch   
 			{
-				throw;
+				// A failure (a locked or full output file, a wrong password) ends the thread with no
+				// FileComplete; an exception left unhandled here would end the whole program.
 			}
 			finally 
 			{
@@ -578,7 +589,7 @@ namespace DrasaRel.CryptographyLib
 		/// <returns></returns>
 		private byte[] GetKeyIVArray(string sPassword)
 		{
-			SymmetricAlgorithm	sAlg = GetEncryptionClass();
+			SymmetricAlgorithm	sAlg = GetEncryptionClass(algorithm);
 			byte[] byteKey;
 			KeySizes[] ks = sAlg.LegalKeySizes;
 			int maxValue = sPassword.Length;
@@ -662,7 +673,7 @@ namespace DrasaRel.CryptographyLib
 		/// Get the appropriate encryption/decryption algorithm based on the incoming encryption algorithm.
 		/// </summary>
 		/// <returns>(des)DES (rc2)RC2 (rijndael)Rijndael (3des)TripleDES</returns>
-		private SymmetricAlgorithm GetEncryptionClass()
+		private SymmetricAlgorithm GetEncryptionClass(EncryptionAlgorithm algorithm)
 		{
 			switch(algorithm)
 			{

@@ -1,8 +1,11 @@
 using System;
+using System.CodeDom.Compiler;
+using System.Diagnostics;
 using System.IO;
 using System.Threading;
 using System.Windows.Forms;
 using DrasaRel.CryptographyLib;
+using Microsoft.CSharp;
 using Xunit;
 
 namespace CryptographyLib.Tests
@@ -52,6 +55,31 @@ namespace CryptographyLib.Tests
         }
 
         [Fact]
+        public void EncryptingFileAfterFileEncryptsEachWithItsOwnNamesAndPassword()
+        {
+            // As "Encrypt all files" does: the next call sets its names before the last thread has started.
+            var names = new string[10];
+            for (int i = 0; i < names.Length; i++) File.WriteAllText(names[i] = Temp(".wav"), "dictation " + i);
+            int completed = 0;
+            var crypto = new FileCrypto();
+            crypto.FileComplete += (s, e) => Interlocked.Increment(ref completed);
+            for (int i = 0; i < names.Length; i++)
+            {
+                crypto.Password = "Password" + i;
+                crypto.InFileName = names[i];
+                crypto.OutFileName = names[i] + ".dsf";
+                crypto.Encrypt();
+            }
+            Assert.True(SpinWait.SpinUntil(() => completed == names.Length, 20000));
+
+            for (int i = 0; i < names.Length; i++)
+            {
+                Run(new FileCrypto { Password = "Password" + i, InFileName = names[i] + ".dsf", OutFileName = names[i] + ".out" }, false);
+                Assert.Equal("dictation " + i, File.ReadAllText(names[i] + ".out"));
+            }
+        }
+
+        [Fact]
         public void MissingPasswordOrNamesRaiseTheirExceptions()
         {
             string plain = Temp(".txt");
@@ -65,7 +93,7 @@ namespace CryptographyLib.Tests
         [Fact]
         public void WrongPasswordNeverGivesTheOriginalBack()
         {
-            // The decrypting thread hits bad padding on the last block and ends with the exception:
+            // The decrypting thread hits bad padding on the last block and ends there:
             // no FileComplete arrives, and the output holds only the wrongly decrypted blocks.
             string plain = Temp(".txt"), cipher = plain + ".dsf", back = Temp(".out");
             File.WriteAllText(plain, "a dictation to keep private");
@@ -79,6 +107,24 @@ namespace CryptographyLib.Tests
             Assert.False(completed);
             Assert.Equal(24, new FileInfo(back).Length);
             Assert.DoesNotContain("dictation", File.ReadAllText(back));
+        }
+
+        [Fact]
+        public void AProgramGoesOnAfterADecryptionFails()
+        {
+            // The test host forgives an exception that ends a thread, a program does not: a small one
+            // decrypts with the wrong password and then says it is still running.
+            string plain = Temp(".txt"), cipher = plain + ".dsf", exe = Temp(".exe"), library = typeof(FileCrypto).Assembly.Location;
+            File.WriteAllText(plain, "a dictation to keep private");
+            Run(new FileCrypto { Password = "Password1", InFileName = plain, OutFileName = cipher }, true);
+            var built = new CSharpCodeProvider().CompileAssemblyFromSource(new CompilerParameters(new[] { "System.dll", library }, exe) { GenerateExecutable = true },
+                "class P { static void Main(string[] a) { new DrasaRel.CryptographyLib.FileCrypto { Password = \"Password2\", InFileName = a[0], OutFileName = a[1] }.Decrypt();" +
+                " System.Threading.Thread.Sleep(2000); System.Console.Write(\"running\"); } }");
+            Assert.Empty(built.Errors);
+            var start = new ProcessStartInfo("mono", $"\"{exe}\" \"{cipher}\" \"{Temp(".out")}\"") { UseShellExecute = false, RedirectStandardOutput = true };
+            start.EnvironmentVariables["MONO_PATH"] = Path.GetDirectoryName(library);
+            using (var program = Process.Start(start))
+                Assert.Equal("running", program.StandardOutput.ReadToEnd());
         }
 
         static string AllText(Control c)
