@@ -151,7 +151,8 @@ namespace ZalviTix.SMTPWizard
 			}
 			catch(Exception E)
 			{
-				//Throw exception to caller.
+				//Close the socket and throw exception to caller.
+                pSocket.Close();
                 lastErrorDescription = E.Message;
                 throw E;
 			}
@@ -652,7 +653,7 @@ namespace ZalviTix.SMTPWizard
 				{
 					sHELLO = "HELO " + szMachineName + "\r\n";
 					FLAG_DID_ESMTP = false;
-					if (SendCommandAndReadReply(sHELLO, ref sHELLO))
+					if (SendCommandAndReadReply(sHELLO, ref sHELLO) && ValidateResponse(sHELLO, "250"))
 					{
 						EHLOReply = sHELLO;
 						return true;
@@ -919,6 +920,7 @@ namespace ZalviTix.SMTPWizard
 				//Check to see if at least one worked.
 				if(!bAtLeastOne)																//need to clear this flag on a reset attempt. 
 				{	
+					SendReset();
 					ClearAuthenticationFlag();
 					lastErrorDescription = "No Recipients accepted by server! Did you authenticate?";
 					return false;

@@ -183,5 +183,25 @@ namespace ZalviTix.Tests
                 Assert.Throws<InvalidOperationException>(() => server.Message("Cancelled"));
             }
         }
+
+        [Fact]
+        public void AMessageWhoseRecipientsAreAllRefusedLeavesTheSessionReadyForTheNext()
+        {
+            using (new NoticeCloser())
+            {
+                var smtp = Connected();
+                Assert.False(smtp.SendMessage("studio@mailhost.example", MailServer.Refused, "refused words", "", ""));
+                Assert.Equal("No Recipients accepted by server! Did you authenticate?", smtp.LastErrorDescription);
+                var message = new SMTPMessage
+                {
+                    From = SMTPMessageRecipient.Parse("studio@mailhost.example"),
+                    TO = SMTPMessageRecipients.Parse("typist@mailhost.example"),
+                    Subject = "After a refusal",
+                };
+                Assert.True(smtp.SendMessage(message));
+                smtp.Disconnect();
+                Assert.Contains("To: <typist@mailhost.example>", server.Message("After a refusal"));
+            }
+        }
     }
 }
