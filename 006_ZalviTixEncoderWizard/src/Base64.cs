@@ -141,20 +141,14 @@ namespace ZalviTix.EncoderWizard
 							while( i < nTotIn );
 
 						}
-						else
-							nBytes--;
 					}
-					else
-						nBytes--;
 				}
-				else
-					nBytes--;
 
 
 
 				// For example, "TWE=" has three data characters, so nBytes is 1 and j runs 2..1,
-				// giving two bytes. "TQ==" leaves nBytes at 2, giving one byte. Input that runs
-				// out mid-group also decrements nBytes for each missing slot.
+				// giving two bytes. "TQ==" leaves nBytes at 2, giving one byte. A slot missing
+				// where the input runs out mid-group counts as no data, so "TWE" gives two bytes too.
 				if( nBytes <= 2 )
 				{
 					for( int j = 2; j >= nBytes; j-- )
@@ -206,10 +200,11 @@ namespace ZalviTix.EncoderWizard
 			//open a filestream to the filename
 			try
 			{
-				FileStream file = File.OpenRead( sFilename );
-				caInputData = new byte[file.Length];
-				file.Read( caInputData, 0, caInputData.Length );
-				file.Close();
+				using( FileStream file = File.OpenRead( sFilename ) )
+				{
+					caInputData = new byte[file.Length];
+					file.Read( caInputData, 0, caInputData.Length );
+				}
 			}
 			catch( IOException e )
 			{
@@ -250,9 +245,8 @@ namespace ZalviTix.EncoderWizard
 			  // open a filestream to the filename
 			  try
 			  {
-				  FileStream file = File.OpenWrite( sFilename );
-				  file.Write( caOutputData, 0, caOutputData.Length );
-				  file.Close();
+				  using( FileStream file = File.Create( sFilename ) )
+					  file.Write( caOutputData, 0, caOutputData.Length );
 			  }
 			  catch( IOException e )
 			  {
@@ -441,10 +435,11 @@ namespace ZalviTix.EncoderWizard
 			//open a filestream to the filename
 			try
 			{
-				FileStream file = File.OpenRead( sFilename );
-				caInputData = new byte[file.Length];
-				file.Read( caInputData, 0, caInputData.Length );
-				file.Close();
+				using( FileStream file = File.OpenRead( sFilename ) )
+				{
+					caInputData = new byte[file.Length];
+					file.Read( caInputData, 0, caInputData.Length );
+				}
 			}
 			catch( IOException e )
 			{
@@ -485,9 +480,8 @@ namespace ZalviTix.EncoderWizard
 			// open a filestream to the filename
 			try
 			{
-				FileStream file = File.OpenWrite( sFilename );
-				file.Write( caOutputData, 0, caOutputData.Length );
-				file.Close();
+				using( FileStream file = File.Create( sFilename ) )
+					file.Write( caOutputData, 0, caOutputData.Length );
 			}
 			catch( IOException e )
 			{

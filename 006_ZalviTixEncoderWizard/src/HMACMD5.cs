@@ -77,10 +77,11 @@ namespace ZalviTix.EncoderWizard
 			//open a filestream to the filename
 			try
 			{
-				FileStream file = File.OpenRead( sFilename );
-				baInputData = new byte[file.Length];
-				file.Read( baInputData, 0, baInputData.Length );
-				file.Close();
+				using( FileStream file = File.OpenRead( sFilename ) )
+				{
+					baInputData = new byte[file.Length];
+					file.Read( baInputData, 0, baInputData.Length );
+				}
 			}
 			catch( IOException e )
 			{

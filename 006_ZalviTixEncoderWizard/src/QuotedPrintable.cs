@@ -120,8 +120,10 @@ namespace ZalviTix.EncoderWizard
 			int CopyInIndex = 0;
 			int CopyInMark = 0;
 
-			// the size of a Quoted-Printable line (including the '=', and '\r\n'
-			baTempData = new byte[((baOutputData.Length/76)*3)+baOutputData.Length+100];
+			// the size of a Quoted-Printable line (including the '=', and '\r\n'). A short line
+			// ending before a long word is followed by a full one, so there are at most two soft
+			// breaks for every 72 bytes.
+			baTempData = new byte[((baOutputData.Length/72)*6)+baOutputData.Length+100];
 
 			for(i=0;i<SourceCopyStop;i++)
 			{
@@ -131,11 +133,11 @@ namespace ZalviTix.EncoderWizard
 				// that doesn't need it. Or break the line when we find
 				// the end of the data and also don't need to extend the
 				// line.
-				if( b1 == '\x0A' || i == SourceCopyStop-1)
+				if( b1 == '\x0A' || (i == SourceCopyStop-1 && i-SourceCopyIndex < QuotedPrintable.MAX_LINE_SIZE))
 				{
-					// At a line feed or at the last byte, the pending segment from SourceCopyIndex
-					// through i is copied unchanged with no soft break. Hard line breaks already
-					// in the data therefore end a line and restart the count.
+					// At a line feed or at a last byte that fits the line, the pending segment from
+					// SourceCopyIndex through i is copied unchanged with no soft break. Hard line
+					// breaks already in the data therefore end a line and restart the count.
 					CopyInIndex = SourceCopyIndex;
 					for(; CopyInIndex < i+1; CopyInIndex++)
 					{
@@ -156,9 +158,13 @@ namespace ZalviTix.EncoderWizard
 						// and we don't want that.  So backup one character at a time
 						// until we hit the aligment point.                        
 						bool b = true;
-						// Walk back from the current byte until it is whitespace, or until the
-						// byte two before it is '='. In the second case i sits on the last hex
-						// digit of an escape, so the three bytes of "=XX" stay on one line.
+						// A line holds at most 75 bytes and the '=' of the break, so the walk
+						// starts two bytes back, at the 75th byte.
+						i -= 2;
+						b1 = baOutputData[i];
+						// Walk back from that byte until it is whitespace, or until the byte two
+						// before it is '='. In the second case i sits on the last hex digit of an
+						// escape, so the three bytes of "=XX" stay on one line.
 						while(b)
 						{
 							// we do not want the new line break in the middle of an 8-bit character.
@@ -176,9 +182,11 @@ namespace ZalviTix.EncoderWizard
 							if(i==SourceCopyIndex)
 							{
 								// just reset the character count and go on
-								i = SourceCopyIndex + QuotedPrintable.MAX_LINE_SIZE-1;
+								i = SourceCopyIndex + QuotedPrintable.MAX_LINE_SIZE-2;
 								// No break point was found back to the line start, so the cut is
-								// forced at 75 bytes past the start, whatever byte lies there.
+								// forced after 75 bytes, or just before an escape it would split.
+								while(baOutputData[i] == 0x3D || baOutputData[i-1] == 0x3D)
+									i--;
 								break;	
 							}
 						}
@@ -280,10 +288,11 @@ namespace ZalviTix.EncoderWizard
 
 			try
 			{
-				FileStream fs = File.OpenRead( sFilename );
-				baInputData = new byte[fs.Length];
-				fs.Read(baInputData, 0, baInputData.Length);
-				fs.Close();
+				using(FileStream fs = File.OpenRead( sFilename ))
+				{
+					baInputData = new byte[fs.Length];
+					fs.Read(baInputData, 0, baInputData.Length);
+				}
 			}
 			catch(IOException fe)
 			{
@@ -354,9 +363,8 @@ namespace ZalviTix.EncoderWizard
 			// writing the file
 			try
 			{
-				FileStream fs = File.Create( sFilename );
-				fs.Write(baOutputData, 0, baOutputData.Length);
-				fs.Close();
+				using(FileStream fs = File.Create( sFilename ))
+					fs.Write(baOutputData, 0, baOutputData.Length);
 			}
 			catch(IOException fe)
 			{
@@ -461,18 +469,19 @@ namespace ZalviTix.EncoderWizard
 						// An entry equal to NOT_HEX means the byte is not accepted as a hex digit.
 						if( Base16[baInputData[i+j]]==0xCA )
 						{
-							// An '=' followed by CR LF is a soft line break. Both bytes are
-							// skipped and nothing is written. Any other non-hex byte after '='
-							// ends decoding, and the bytes decoded so far are returned.
+							// An '=' followed by CR LF, or by a bare LF, is a soft line break.
+							// The break is skipped and nothing is written. Any other non-hex
+							// byte after '=' ends decoding, and the bytes decoded so far are
+							// returned.
 							IsHex = false;
 
 							// here we check for a CRLF combo, which is the strange line
-							// break character combo we get in from email.
-							if(baInputData[i+j]==13 && baInputData[i+j+1]==10)
+							// break character combo we get in from email, or a lone LF.
+							if(j==0 && (baInputData[i]==10 || (baInputData[i]==13 && baInputData[i+1]==10)))
 							{
 								// Yes, we do need to increment.  We are
 								// finished with this 3 byte combo.
-								i+=2;
+								i += (baInputData[i]==13) ? 2 : 1;
 								// and now we can break out to the next
 								// character.
 								break;
@@ -578,10 +587,11 @@ namespace ZalviTix.EncoderWizard
 
 			try
 			{
-				FileStream fs = File.OpenRead( sFilename );
-				baInputData = new byte[fs.Length];
-				fs.Read(baInputData, 0, baInputData.Length);
-				fs.Close();
+				using(FileStream fs = File.OpenRead( sFilename ))
+				{
+					baInputData = new byte[fs.Length];
+					fs.Read(baInputData, 0, baInputData.Length);
+				}
 			}
 			catch(IOException fe)
 			{
@@ -645,9 +655,8 @@ namespace ZalviTix.EncoderWizard
 
 			try
 			{
-				FileStream fs = File.Create( sFilename );
-				fs.Write(baOutputData, 0, baOutputData.Length);
-				fs.Close();
+				using(FileStream fs = File.Create( sFilename ))
+					fs.Write(baOutputData, 0, baOutputData.Length);
 			}
 			catch(IOException fe)
 			{
@@ -744,8 +753,8 @@ namespace ZalviTix.EncoderWizard
 				0xCA, 0xCA, 0xCA, 0xCA,
 				0xCA, 0xCA, 0xCA, 0xCA,
 				0xCA, 0xCA, 0xCA, 0xCA,
-				0xCA, 0xCA, 0xCA, 0xCA,
-				0xCA, 0xCA, 0xCA, 0xCA,
+				0xCA, 0x0A, 0x0B, 0x0C,
+				0x0D, 0x0E, 0x0F, 0xCA,
 				0xCA, 0xCA, 0xCA, 0xCA,
 				0xCA, 0xCA, 0xCA, 0xCA,
 				0xCA, 0xCA, 0xCA, 0xCA,

@@ -148,10 +148,9 @@ namespace ZalviTix.EncoderWizard
 
 			//Generate the pre-header.
 			i = 128;
-			// The fulllen argument is always replaced by the length of this buffer, so the size=
-			// value in a multi-part header is this part's byte count. For example, 3000 bytes in
-			// give size=3000.
-			fulllen = lenleft = naInputData.Length;
+			// The size= value in a multi-part header is fulllen, the whole file's byte count,
+			// while the trailer's size= is this part's byte count.
+			lenleft = naInputData.Length;
 
 			System.Diagnostics.Trace.WriteLine("Encode (" + lenleft.ToString() + " bytes)");
 			// A part of 0 means a single posting with no =ypart line. Any other value produces the
@@ -188,8 +187,10 @@ namespace ZalviTix.EncoderWizard
 				}
 				else
 				{
-					begin = end + 1;
-					end += lenleft;
+					// Parts before the last one all have this part's length, and the last one
+					// ends the file.
+					end = (part == lastpart) ? fulllen : part * lenleft;
+					begin = end - lenleft + 1;
 				}
 
 				// In the multi-part case this header is followed by an =ypart line. The decoder
@@ -446,11 +447,12 @@ namespace ZalviTix.EncoderWizard
 
 			try 
 			{
-				FileStream fsReadFromDisk = File.OpenRead(sFilename);
-				caInputData = new byte[fsReadFromDisk.Length];
-				// The file is read with a single Read call into a buffer sized to the whole file.
-				fsReadFromDisk.Read(caInputData, 0, caInputData.Length);
-				fsReadFromDisk.Close();
+				using (FileStream fsReadFromDisk = File.OpenRead(sFilename))
+				{
+					caInputData = new byte[fsReadFromDisk.Length];
+					// The file is read with a single Read call into a buffer sized to the whole file.
+					fsReadFromDisk.Read(caInputData, 0, caInputData.Length);
+				}
 			}
 			catch (IOException ioe) 
 			{
@@ -506,9 +508,8 @@ namespace ZalviTix.EncoderWizard
 			byte[] naOutputData = EncodeData(ref caInputData, postname, part, lastpart, fulllen);
 			try 
 			{
-				FileStream fsWriteToDisk = File.Create(sFilename);
-				fsWriteToDisk.Write(naOutputData, 0, naOutputData.Length);
-				fsWriteToDisk.Close();
+				using (FileStream fsWriteToDisk = File.Create(sFilename))
+					fsWriteToDisk.Write(naOutputData, 0, naOutputData.Length);
 			}
 			catch (IOException ioe) 
 			{
@@ -554,10 +555,11 @@ namespace ZalviTix.EncoderWizard
 
 			try 
 			{
-				FileStream fsReadFromDisk = File.OpenRead(sFilename);
-				caInputData = new byte[fsReadFromDisk.Length];
-				fsReadFromDisk.Read(caInputData, 0, caInputData.Length);
-				fsReadFromDisk.Close();
+				using (FileStream fsReadFromDisk = File.OpenRead(sFilename))
+				{
+					caInputData = new byte[fsReadFromDisk.Length];
+					fsReadFromDisk.Read(caInputData, 0, caInputData.Length);
+				}
 			}
 			catch (IOException ioe) 
 			{
@@ -610,9 +612,8 @@ namespace ZalviTix.EncoderWizard
 
 			try 
 			{
-				FileStream fsWriteToDisk = File.Create(sFilename);
-				fsWriteToDisk.Write(naOutputData, 0, naOutputData.Length);
-				fsWriteToDisk.Close();
+				using (FileStream fsWriteToDisk = File.Create(sFilename))
+					fsWriteToDisk.Write(naOutputData, 0, naOutputData.Length);
 			}
 			catch (IOException ioe) 
 			{
@@ -809,9 +810,9 @@ namespace ZalviTix.EncoderWizard
 				bDataGOOD = DecodePartfromData(ref part, ref sDecodedData, ref partcrc, ref myCRC);
 				if (bDataGOOD) 
 				{
-					// ln here is the trailer size=. The header and trailer sizes were already
-					// compared in FindPartfromData.
-					if ((ln != sDecodedData.Length) && (ln != -1))
+					// ln here is the trailer size=, and crc its crc32= (-1 when absent). The
+					// header and trailer sizes were already compared in FindPartfromData.
+					if (((ln != sDecodedData.Length) && (ln != -1)) || ((crc != -1) && (crc != myCRC.CalculatedCRC)))
 						bDataGOOD = false;
 					else
 					{
@@ -859,7 +860,8 @@ namespace ZalviTix.EncoderWizard
 		}
 		/// <summary>
 		/// The value runs from just after the keyword to the next space, or to the end of the
-		/// string. An empty value returns false and leaves sResult as the empty string.
+		/// string. A name= value, which may hold spaces, runs to the end of the string. An empty
+		/// value returns false and leaves sResult as the empty string.
 		/// </summary>
 		private bool getvalue(ref string strInput, string strKeyWord, ref string sResult)
 		{
@@ -874,7 +876,7 @@ namespace ZalviTix.EncoderWizard
 				index += strKeyWord.Length;
 				if (index < strInput.Length)
 				{
-					i = strInput.IndexOf(" ", index);
+					i = (strKeyWord == " name=") ? -1 : strInput.IndexOf(" ", index);
 					if (i == -1) i = strInput.Length;
 					if (i != -1)
 					{
@@ -992,10 +994,9 @@ namespace ZalviTix.EncoderWizard
 										datalen = int.Parse(part);
 									else
 										datalen = -1;
-									// pcrc= is read as a decimal number, while crc32= is read as
-									// hex.
-									if (getvalue(ref footer, " pcrc=", ref part)) 
-										crc = int.Parse(part);
+									// pcrc32= and crc32= are both read as hex.
+									if (getvalue(ref footer, " pcrc32=", ref part)) 
+										crc = int.Parse(part, System.Globalization.NumberStyles.HexNumber);
 									else
 										crc = -1;
 									if (getvalue(ref footer, " crc32=", ref part)) 
@@ -1062,8 +1063,8 @@ namespace ZalviTix.EncoderWizard
 			else
 				linelen = -1;
 
-			if (getvalue(ref footer, " pcrc=", ref parthoot))
-				crc = int.Parse(parthoot);
+			if (getvalue(ref footer, " pcrc32=", ref parthoot))
+				crc = int.Parse(parthoot, System.Globalization.NumberStyles.HexNumber);
 			else
 				crc = -1;
 
@@ -1144,7 +1145,7 @@ namespace ZalviTix.EncoderWizard
 				{
 					//This is okay, because we can't end a (valid) part with a "=", becaused it would
 					//be directly followed by a "y"
-					if (j < extlen)
+					if (j + 1 < extlen)
 					{
 						z++;
 						currbyte = (byte) strInputData[z];
@@ -1188,7 +1189,9 @@ namespace ZalviTix.EncoderWizard
 			char[] temp1 = new char[offset];
 			// The decoded bytes are returned as one char per byte, in the range 0 to 255.
 			Array.Copy(myRawData, 0, temp1, 0, offset);
-			// This CRC covers only this span, while dataCRC keeps accumulating across parts.
+			// This CRC covers only this span, while dataCRC keeps accumulating across parts. An
+			// expected CRC given in crc (-1 for none) that differs from it fails the span.
+			if ((crc != -1) && (crc != mydataCRC.CalculatedCRC)) return false;
 			crc = mydataCRC.CalculatedCRC;
 			data = new String(temp1);
 			return true;

@@ -24,6 +24,8 @@ namespace ZalviTix.Tests
                 Assert.Equal("TWFu", b64.EncodeData(ref text));
                 text = "TWE=";
                 Assert.Equal("Ma", b64.DecodeData(ref text));
+                text = "TWE"; // unpadded
+                Assert.Equal("Ma", b64.DecodeData(ref text));
 
                 var data = new byte[200];
                 new Random(3).NextBytes(data);
@@ -32,6 +34,24 @@ namespace ZalviTix.Tests
                 Assert.Equal(76, lines[0].Length);
                 Assert.Equal(Convert.ToBase64String(data), string.Concat(lines));
                 Assert.Equal(data, b64.DecodeData(ref encoded));
+            }
+        }
+
+        [Fact]
+        public void Base64WritesOverALongerFile()
+        {
+            using (new NoticeCloser())
+            {
+                var b64 = new Base64();
+                string file = Path.GetTempFileName();
+                File.WriteAllBytes(file, new byte[100]);
+                string text = "Man";
+                b64.EncodeDataToFile(ref text, file);
+                Assert.Equal("TWFu", File.ReadAllText(file));
+                File.WriteAllBytes(file, new byte[100]);
+                text = "TWFu";
+                b64.DecodeDataToFile(ref text, file);
+                Assert.Equal("Man", File.ReadAllText(file));
             }
         }
 
@@ -50,6 +70,36 @@ namespace ZalviTix.Tests
                 Assert.All(lines.Take(lines.Length - 1).Skip(1), l => Assert.EndsWith("=", l));
                 Assert.All(lines, l => Assert.True(l.Length <= 77, l));
                 Assert.Equal(data, qp.DecodeData(ref encoded));
+            }
+        }
+
+        [Fact]
+        public void QuotedPrintableKeepsEscapesWholeInLongWordsAndEncodesManyLongLinks()
+        {
+            using (new NoticeCloser())
+            {
+                var qp = new QuotedPrintable();
+                string link = "<a href=\"https://example.org/" + new string('p', 120) + "\">link</a>";
+                // words of 70 to 77 letters, each ending in an accented one, so its escape falls near the line's end;
+                // and HTML with many long links, which needs two soft breaks in some 72 bytes
+                foreach (string text in new[] { string.Join("\r\n", Enumerable.Range(70, 8).Select(n => new string('a', n) + "\u00e9")),
+                                                string.Join(" ", Enumerable.Repeat(link, 60)) })
+                {
+                    byte[] data = Bytes(text);
+                    byte[] encoded = qp.EncodeData(ref data);
+                    Assert.Equal(data, qp.DecodeData(ref encoded));
+                }
+            }
+        }
+
+        [Fact]
+        public void QuotedPrintableDecodesLowercaseHexAndBareLineFeedBreaks()
+        {
+            using (new NoticeCloser())
+            {
+                var qp = new QuotedPrintable();
+                string text = "caf=e9 au=\nlait";
+                Assert.Equal("caf\u00e9 aulait", qp.DecodeData(ref text));
             }
         }
 
@@ -78,6 +128,41 @@ namespace ZalviTix.Tests
 
                 string damaged = Text(enc);
                 damaged = damaged.Remove(damaged.IndexOf("\r\n") + 10, 1);
+                y.DecodeData(ref damaged, ref name, ref crc, ref good);
+                Assert.False(good);
+
+                damaged = encoded.Replace("abc", "abd"); // same length, "123456789" becomes "12345678:"
+                y.DecodeData(ref damaged, ref name, ref crc, ref good);
+                Assert.False(good);
+            }
+        }
+
+        [Fact]
+        public void YEncSplitsAFileIntoPartsAndJoinsThem()
+        {
+            using (new NoticeCloser())
+            {
+                var y = new yEnc();
+                var data = new byte[250];
+                new Random(5).NextBytes(data);
+                var parts = new StringBuilder();
+                for (int part = 1; part <= 3; part++)
+                {
+                    byte[] slice = data.Skip((part - 1) * 100).Take(100).ToArray();
+                    parts.Append(Text(y.EncodeData(ref slice, "my dictation.wav", part, 3, data.Length)));
+                }
+                string posting = parts.ToString();
+                Assert.Contains("=ypart begin=101 end=200\r\n", posting);
+                Assert.Contains("=ypart begin=201 end=250\r\n", posting);
+
+                byte[] encoded = Bytes(posting);
+                string name = ""; int crc = 0; bool good = false;
+                Assert.Equal(data, y.DecodeData(ref encoded, ref name, ref crc, ref good));
+                Assert.True(good);
+                Assert.Equal("my dictation.wav", name);
+
+                int at = posting.IndexOf("\r\n", posting.IndexOf("=ypart begin=101")) + 5; // in part 2's data
+                string damaged = posting.Substring(0, at) + (posting[at] == 'q' ? 'r' : 'q') + posting.Substring(at + 1);
                 y.DecodeData(ref damaged, ref name, ref crc, ref good);
                 Assert.False(good);
             }
