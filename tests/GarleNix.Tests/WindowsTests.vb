@@ -167,7 +167,7 @@ Public Class WindowsTests
         Try
             For Each ok As Boolean In {True, False}
                 Main.BeginInvoke(New Action(Sub() Fire(Main, "cmd_showword_Click", Main, EventArgs.Empty)))
-                Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of Dialog2)().Any(Function(shown) shown.Visible)))
+                Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of Dialog2)().Any(Function(shown) shown.Visible)), $"{If(ok, "OK", "Cancel")}: not shown; said {TakeSaid()}; forms " & String.Join(",", OnUI(Function() Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & ":" & f.Visible & ":" & f.Modal).ToArray())))
                 OnUI(Sub()
                          Dim dialog = Application.OpenForms.OfType(Of Dialog2)().Single()
                          Call If(ok, dialog.OK_Button, dialog.Cancel_Button).PerformClick()
