@@ -162,17 +162,25 @@ Public Class WindowsTests
 
     <Fact>
     Public Sub DialogTwoOpensFromTheShowButtonAndOKOrCancelClosesIt()
-        ' Answer None leaves the dialog to the test; cmd_showword is hidden in the designer, so its handler:
-        Answer = DialogResult.None
+        ' A button that does not close the dialog leaves it to the answerer, which ends it with Abort.
+        Answer = DialogResult.Abort
         Try
             For Each ok As Boolean In {True, False}
-                Main.BeginInvoke(New Action(Sub() Fire(Main, "cmd_showword_Click", Main, EventArgs.Empty)))
-                Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of Dialog2)().Any(Function(shown) shown.Visible)), $"{If(ok, "OK", "Cancel")}: not shown; said {TakeSaid()}; forms " & String.Join(",", OnUI(Function() Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & ":" & f.Visible & ":" & f.Modal).ToArray())))
-                OnUI(Sub()
-                         Dim dialog = Application.OpenForms.OfType(Of Dialog2)().Single()
-                         Call If(ok, dialog.OK_Button, dialog.Cancel_Button).PerformClick()
-                     End Sub)
-                Assert.True(WaitFor(Function() Not Application.OpenForms.OfType(Of Dialog2)().Any()), If(ok, "OK", "Cancel"))
+                Dim result = OnUI(Function()
+                                      Dim dialog = GarleNix.My.MyProject.Forms.Dialog2
+                                      ' The button is pressed from the dialog's modal loop.
+                                      Dim press As New Timer With {.Interval = 50}
+                                      AddHandler press.Tick, Sub()
+                                                                 press.Stop()
+                                                                 Call If(ok, dialog.OK_Button, dialog.Cancel_Button).PerformClick()
+                                                             End Sub
+                                      press.Start()
+                                      ' cmd_showword is hidden in the designer, so its handler; it returns when the dialog closes.
+                                      Fire(Main, "cmd_showword_Click", Main, EventArgs.Empty)
+                                      press.Dispose()
+                                      Return dialog.DialogResult
+                                  End Function)
+                Assert.Equal(If(ok, DialogResult.OK, DialogResult.Cancel), result)
             Next
         Finally
             Answer = DialogResult.OK
