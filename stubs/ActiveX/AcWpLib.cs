@@ -1,5 +1,5 @@
 // The word-processor component's interop types, written from their caller: the wrapper AxAcWp in
-// 001_AxAcWpLib calls these members on the control object, and the stand-in AcWp beside this file
+// AxAcWpLib calls these members on the control object, and the stand-in AcWp beside this file
 // implements them.
 namespace AcWpLib
 {

@@ -31,7 +31,7 @@ Public Module TheProgram
     End Property
 
     Private Function Start() As Form1
-        Dim data As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "..", "004_GarleNix", "data"))
+        Dim data As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", "..", "..", "GarleNix", "data"))
         For Each file As String In Directory.GetFiles(data, "*", SearchOption.AllDirectories)
             Dim target As String = Path.Combine(DriveC, "Program Files", "EVBENOR Dictate", file.Substring(data.Length + 1))
             Directory.CreateDirectory(Path.GetDirectoryName(target))
