@@ -14,7 +14,7 @@ Public Module TheProgram
     Private ReadOnly started As New Lazy(Of Form1)(AddressOf Start)
     Private programThread As Thread
     Public ReadOnly Said As New List(Of String)
-    ''' <summary>The button a test wants pressed on the next message boxes (OK when Nothing is set).</summary>
+    ''' <summary>The button a test wants pressed on the next message boxes (None: the test presses them itself).</summary>
     Public Answer As DialogResult = DialogResult.OK
 
     ''' <summary>"C:\" as stubs/winpaths maps it for the test host (tests/GarleNix.Tests' runsettings).</summary>
@@ -101,6 +101,7 @@ Public Module TheProgram
                 For Each box As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                     If box.Modal AndAlso box.Visible AndAlso TypeOf box IsNot Form1 Then
                         box.Invoke(Sub()
+                                       If Answer = DialogResult.None Then Return
                                        If FileToOpen IsNot Nothing AndAlso box.GetType().Name = "DialogForm" Then
                                            TypeFileName(box)
                                            Return

@@ -162,17 +162,23 @@ Public Class WindowsTests
 
     <Fact>
     Public Sub DialogTwoOpensFromTheShowButtonAndOKOrCancelClosesIt()
-        ' A button that does not close the dialog leaves it to the answerer, which ends it with Abort.
-        Answer = DialogResult.Abort
+        ' The test presses the buttons itself; a button that does not close the dialog leaves it to the next tick, which ends it with Abort.
+        Answer = DialogResult.None
         Try
             For Each ok As Boolean In {True, False}
                 Dim result = OnUI(Function()
                                       Dim dialog = GarleNix.My.MyProject.Forms.Dialog2
                                       ' The button is pressed from the dialog's modal loop.
                                       Dim press As New Timer With {.Interval = 50}
+                                      Dim pressed As Boolean = False
                                       AddHandler press.Tick, Sub()
-                                                                 press.Stop()
-                                                                 Call If(ok, dialog.OK_Button, dialog.Cancel_Button).PerformClick()
+                                                                 If pressed Then
+                                                                     press.Stop()
+                                                                     dialog.DialogResult = DialogResult.Abort
+                                                                 Else
+                                                                     pressed = True
+                                                                     Call If(ok, dialog.OK_Button, dialog.Cancel_Button).PerformClick()
+                                                                 End If
                                                              End Sub
                                       press.Start()
                                       ' cmd_showword is hidden in the designer, so its handler; it returns when the dialog closes.
