@@ -132,8 +132,7 @@ namespace AxAcWpLib
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("GetQDManager", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            object ret = this.ocx.GetQDManager();
-            return ret;
+            return this.ocx.GetQDManager();
         }
         public virtual object GetQDEdit()
         {
@@ -141,8 +140,7 @@ namespace AxAcWpLib
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("GetQDEdit", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            object ret = this.ocx.GetQDEdit();
-            return ret;
+            return this.ocx.GetQDEdit();
         }
         /// <summary>
         /// The window value is returned as a plain int, not an IntPtr.
@@ -153,8 +151,7 @@ namespace AxAcWpLib
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("GetWindow", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = this.ocx.GetWindow();
-            return ret;
+            return this.ocx.GetWindow();
         }
         public virtual int GetDWMeasurementUnit()
         {
@@ -162,8 +159,7 @@ namespace AxAcWpLib
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("GetDWMeasurementUnit", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = this.ocx.GetDWMeasurementUnit();
-            return ret;
+            return this.ocx.GetDWMeasurementUnit();
         }
         /// <summary>
         /// Takes no arguments and returns the component's result as an untyped object.
@@ -174,8 +170,7 @@ namespace AxAcWpLib
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("SetWABVariant", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            object ret = this.ocx.SetWABVariant();
-            return ret;
+            return this.ocx.SetWABVariant();
         }
         public virtual void MailMergeViewResults()
         {
