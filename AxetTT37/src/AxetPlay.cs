@@ -1791,8 +1791,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("DrawTextBiDiModeFlagsReadingOnly", ActiveXInvokeKind.MethodInvoke);
             }
-            int num = this.ocx.DrawTextBiDiModeFlagsReadingOnly();
-            return num;
+            return this.ocx.DrawTextBiDiModeFlagsReadingOnly();
         }
 
         public virtual void InitiateAction()
@@ -1810,8 +1809,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("IsRightToLeft", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.IsRightToLeft();
-            return flag;
+            return this.ocx.IsRightToLeft();
         }
 
         public virtual bool UseRightToLeftReading()
@@ -1820,8 +1818,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("UseRightToLeftReading", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.UseRightToLeftReading();
-            return flag;
+            return this.ocx.UseRightToLeftReading();
         }
 
         public virtual bool UseRightToLeftScrollBar()
@@ -1830,8 +1827,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("UseRightToLeftScrollBar", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.UseRightToLeftScrollBar();
-            return flag;
+            return this.ocx.UseRightToLeftScrollBar();
         }
 
         /// <summary>
@@ -1844,8 +1840,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("VolumeLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.VolumeLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.VolumeLogProperties(title, parentProp, indent);
         }
 
         public virtual void InitCtrl(int iControlType, string sBitMap, string sControlName)
@@ -1872,8 +1867,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("LogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.LogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.LogProperties(title, parentProp, indent);
         }
 
         public virtual bool FillErrorStrings(bool bWarning, int lSetError)
@@ -1882,8 +1876,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("FillErrorStrings", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.FillErrorStrings(bWarning, lSetError);
-            return flag;
+            return this.ocx.FillErrorStrings(bWarning, lSetError);
         }
 
         public virtual string StringWAVEERR(int iValue)
@@ -1892,8 +1885,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("StringWAVEERR", ActiveXInvokeKind.MethodInvoke);
             }
-            string str = this.ocx.StringWAVEERR(iValue);
-            return str;
+            return this.ocx.StringWAVEERR(iValue);
         }
 
         public virtual bool AboutLogProperties(string title, string parentProp, string indent)
@@ -1902,8 +1894,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("AboutLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.AboutLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.AboutLogProperties(title, parentProp, indent);
         }
 
         public virtual bool DeviceLogProperties(string title, string parentProp, string indent)
@@ -1912,8 +1903,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("DeviceLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.DeviceLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.DeviceLogProperties(title, parentProp, indent);
         }
 
         public virtual bool ErrorLogProperties(string title, string parentProp, string indent)
@@ -1922,8 +1912,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("ErrorLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.ErrorLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.ErrorLogProperties(title, parentProp, indent);
         }
 
         public virtual bool PopupLogProperties(string title, string parentProp, string indent)
@@ -1932,8 +1921,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("PopupLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.PopupLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.PopupLogProperties(title, parentProp, indent);
         }
 
         public virtual bool PositionLogProperties(string title, string parentProp, string indent)
@@ -1942,8 +1930,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("PositionLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.PositionLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.PositionLogProperties(title, parentProp, indent);
         }
 
         /// <summary>
@@ -1955,8 +1942,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferCreateBuffer", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferCreateBuffer(size);
-            return flag;
+            return this.ocx.SourceBufferCreateBuffer(size);
         }
 
         public virtual bool SourceBufferDeleteAfter(float position)
@@ -1965,8 +1951,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferDeleteAfter", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferDeleteAfter(position);
-            return flag;
+            return this.ocx.SourceBufferDeleteAfter(position);
         }
 
         public virtual bool SourceBufferDeleteBefore(float position)
@@ -1975,8 +1960,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferDeleteBefore", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferDeleteBefore(position);
-            return flag;
+            return this.ocx.SourceBufferDeleteBefore(position);
         }
 
         public virtual bool SourceBufferFreeBuffer()
@@ -1985,8 +1969,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferFreeBuffer", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferFreeBuffer();
-            return flag;
+            return this.ocx.SourceBufferFreeBuffer();
         }
 
         /// <summary>
@@ -1999,8 +1982,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferLoadFromBuffer", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferLoadFromBuffer(sHandle);
-            return flag;
+            return this.ocx.SourceBufferLoadFromBuffer(sHandle);
         }
 
         public virtual bool SourceBufferLoadFromFile(string sFileName)
@@ -2009,8 +1991,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferLoadFromFile", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferLoadFromFile(sFileName);
-            return flag;
+            return this.ocx.SourceBufferLoadFromFile(sFileName);
         }
 
         public virtual bool SourceBufferLogProperties(string title, string parentProp, string indent)
@@ -2019,8 +2000,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.SourceBufferLogProperties(title, parentProp, indent);
         }
 
         public virtual bool SourceBufferSaveToFile(string sFileName)
@@ -2029,8 +2009,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceBufferSaveToFile", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceBufferSaveToFile(sFileName);
-            return flag;
+            return this.ocx.SourceBufferSaveToFile(sFileName);
         }
 
         public virtual bool SourceFormatLogProperties(string title, string parentProp, string indent)
@@ -2039,8 +2018,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceFormatLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceFormatLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.SourceFormatLogProperties(title, parentProp, indent);
         }
 
         public virtual bool SourceLogProperties(string title, string parentProp, string indent)
@@ -2049,8 +2027,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("SourceLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.SourceLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.SourceLogProperties(title, parentProp, indent);
         }
 
         /// <summary>
@@ -2063,8 +2040,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogAdd", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogAdd(time, newStr);
-            return flag;
+            return this.ocx.TeleScopeLogAdd(time, newStr);
         }
 
         public virtual bool TeleScopeLogClear()
@@ -2073,8 +2049,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogClear", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogClear();
-            return flag;
+            return this.ocx.TeleScopeLogClear();
         }
 
         public virtual bool TeleScopeLogCopy()
@@ -2083,8 +2058,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogCopy", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogCopy();
-            return flag;
+            return this.ocx.TeleScopeLogCopy();
         }
 
         public virtual bool TeleScopeLogLogProperties(string title, string parentProp, string indent)
@@ -2093,8 +2067,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.TeleScopeLogLogProperties(title, parentProp, indent);
         }
 
         public virtual bool TeleScopeLogPrint()
@@ -2103,8 +2076,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogPrint", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogPrint();
-            return flag;
+            return this.ocx.TeleScopeLogPrint();
         }
 
         public virtual bool TeleScopeLogUpdate(string newStr)
@@ -2113,8 +2085,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogUpdate", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogUpdate(newStr);
-            return flag;
+            return this.ocx.TeleScopeLogUpdate(newStr);
         }
 
         public virtual bool TeleScopeLogProperties(string title, string parentProp, string indent)
@@ -2123,8 +2094,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TeleScopeLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TeleScopeLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.TeleScopeLogProperties(title, parentProp, indent);
         }
 
         public virtual bool TimerLogProperties(string title, string parentProp, string indent)
@@ -2133,8 +2103,7 @@ namespace AxetTT37
             {
                 throw new InvalidActiveXStateException("TimerLogProperties", ActiveXInvokeKind.MethodInvoke);
             }
-            bool flag = this.ocx.TimerLogProperties(title, parentProp, indent);
-            return flag;
+            return this.ocx.TimerLogProperties(title, parentProp, indent);
         }
 
         /// <summary>
