@@ -717,8 +717,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("DrawTextBiDiModeFlagsReadingOnly", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            int pRetVal = this.ocx.DrawTextBiDiModeFlagsReadingOnly();
-            return pRetVal;
+            return this.ocx.DrawTextBiDiModeFlagsReadingOnly();
         }
 
         public virtual void InitiateAction()
@@ -736,8 +735,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("IsRightToLeft", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.IsRightToLeft();
-            return pRetVal;
+            return this.ocx.IsRightToLeft();
         }
 
         public virtual bool UseRightToLeftReading()
@@ -746,8 +744,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("UseRightToLeftReading", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.UseRightToLeftReading();
-            return pRetVal;
+            return this.ocx.UseRightToLeftReading();
         }
 
         public virtual bool UseRightToLeftScrollBar()
@@ -756,8 +753,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("UseRightToLeftScrollBar", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.UseRightToLeftScrollBar();
-            return pRetVal;
+            return this.ocx.UseRightToLeftScrollBar();
         }
 
         /// <summary>
@@ -770,8 +766,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("StringLINECALLFEATURES", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            string pRetVal = this.ocx.StringLINECALLFEATURES(iValue);
-            return pRetVal;
+            return this.ocx.StringLINECALLFEATURES(iValue);
         }
 
         /// <summary>
@@ -784,8 +779,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("StringLINECALLFEATURES2", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            string pRetVal = this.ocx.StringLINECALLFEATURES2(iValue);
-            return pRetVal;
+            return this.ocx.StringLINECALLFEATURES2(iValue);
         }
 
         /// <summary>
@@ -812,8 +806,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("LineLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.LineLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.LineLogProperties(title, parentProp, indent);
         }
 
         public virtual bool PhoneLogProperties(string title, string parentProp, string indent)
@@ -822,8 +815,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("PhoneLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.PhoneLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.PhoneLogProperties(title, parentProp, indent);
         }
 
         public virtual bool PopupLogProperties(string title, string parentProp, string indent)
@@ -832,8 +824,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("PopupLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.PopupLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.PopupLogProperties(title, parentProp, indent);
         }
 
         public virtual bool PrivilegeLogProperties(string title, string parentProp, string indent)
@@ -842,8 +833,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("PrivilegeLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.PrivilegeLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.PrivilegeLogProperties(title, parentProp, indent);
         }
 
         public virtual bool TAPILogProperties(string title, string parentProp, string indent)
@@ -852,8 +842,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TAPILogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TAPILogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.TAPILogProperties(title, parentProp, indent);
         }
 
         public virtual bool TerminalLogProperties(string title, string parentProp, string indent)
@@ -862,8 +851,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TerminalLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TerminalLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.TerminalLogProperties(title, parentProp, indent);
         }
 
         public virtual bool TransferLogProperties(string title, string parentProp, string indent)
@@ -872,8 +860,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TransferLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TransferLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.TransferLogProperties(title, parentProp, indent);
         }
 
         public virtual bool TransferParametersLogProperties(string title, string parentProp, string indent)
@@ -882,8 +869,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TransferParametersLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TransferParametersLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.TransferParametersLogProperties(title, parentProp, indent);
         }
 
         public virtual bool WavePlayLogProperties(string title, string parentProp, string indent)
@@ -892,8 +878,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("WavePlayLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.WavePlayLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.WavePlayLogProperties(title, parentProp, indent);
         }
 
         public virtual bool WaveRecordLogProperties(string title, string parentProp, string indent)
@@ -902,8 +887,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("WaveRecordLogProperties", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.WaveRecordLogProperties(title, parentProp, indent);
-            return pRetVal;
+            return this.ocx.WaveRecordLogProperties(title, parentProp, indent);
         }
 
         /// <summary>
@@ -916,8 +900,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("DeviceConfigure", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.DeviceConfigure();
-            return pRetVal;
+            return this.ocx.DeviceConfigure();
         }
 
         /// <summary>
@@ -930,8 +913,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallAnswer", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallAnswer();
-            return pRetVal;
+            return this.ocx.CallAnswer();
         }
 
         /// <summary>
@@ -944,8 +926,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallDial", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallDial();
-            return pRetVal;
+            return this.ocx.CallDial();
         }
 
         /// <summary>
@@ -958,8 +939,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallPark", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallPark(sPhoneNumber);
-            return pRetVal;
+            return this.ocx.CallPark(sPhoneNumber);
         }
 
         /// <summary>
@@ -972,8 +952,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallPickup", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallPickup(sPhoneNumber, sGroupID);
-            return pRetVal;
+            return this.ocx.CallPickup(sPhoneNumber, sGroupID);
         }
 
         public virtual bool CallRedirect(string sPhoneNumber)
@@ -982,8 +961,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallRedirect", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallRedirect(sPhoneNumber);
-            return pRetVal;
+            return this.ocx.CallRedirect(sPhoneNumber);
         }
 
         public virtual bool CallUnpark(string sPhoneNumber)
@@ -992,8 +970,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallUnpark", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallUnpark(sPhoneNumber);
-            return pRetVal;
+            return this.ocx.CallUnpark(sPhoneNumber);
         }
 
         /// <summary>
@@ -1008,8 +985,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("ConferenceDial", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.ConferenceDial();
-            return pRetVal;
+            return this.ocx.ConferenceDial();
         }
 
         public virtual bool ConferenceSwapHold()
@@ -1018,8 +994,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("ConferenceSwapHold", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.ConferenceSwapHold();
-            return pRetVal;
+            return this.ocx.ConferenceSwapHold();
         }
 
         public virtual bool ConferenceAddCall()
@@ -1028,8 +1003,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("ConferenceAddCall", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.ConferenceAddCall();
-            return pRetVal;
+            return this.ocx.ConferenceAddCall();
         }
 
         public virtual bool ConferenceRemoveCall()
@@ -1038,8 +1012,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("ConferenceRemoveCall", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.ConferenceRemoveCall();
-            return pRetVal;
+            return this.ocx.ConferenceRemoveCall();
         }
 
         public virtual bool TransferDial()
@@ -1048,8 +1021,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TransferDial", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TransferDial();
-            return pRetVal;
+            return this.ocx.TransferDial();
         }
 
         public virtual bool TransferSwapHold()
@@ -1058,8 +1030,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TransferSwapHold", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TransferSwapHold();
-            return pRetVal;
+            return this.ocx.TransferSwapHold();
         }
 
         public virtual bool TransferComplete()
@@ -1068,8 +1039,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TransferComplete", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TransferComplete();
-            return pRetVal;
+            return this.ocx.TransferComplete();
         }
 
         public virtual bool TransferThreeWay()
@@ -1078,8 +1048,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("TransferThreeWay", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.TransferThreeWay();
-            return pRetVal;
+            return this.ocx.TransferThreeWay();
         }
 
         /// <summary>
@@ -1092,8 +1061,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallHandOff", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallHandOff(sApplication);
-            return pRetVal;
+            return this.ocx.CallHandOff(sApplication);
         }
 
         public virtual bool CallHangup()
@@ -1102,8 +1070,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallHangup", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallHangup();
-            return pRetVal;
+            return this.ocx.CallHangup();
         }
 
         public virtual bool CallHold()
@@ -1112,8 +1079,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallHold", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallHold();
-            return pRetVal;
+            return this.ocx.CallHold();
         }
 
         /// <summary>
@@ -1126,8 +1092,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallSendDigits", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallSendDigits(sDigits, dwDuration);
-            return pRetVal;
+            return this.ocx.CallSendDigits(sDigits, dwDuration);
         }
 
         /// <summary>
@@ -1140,8 +1105,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallSendPulseDigits", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallSendPulseDigits(sDigits, dwDuration);
-            return pRetVal;
+            return this.ocx.CallSendPulseDigits(sDigits, dwDuration);
         }
 
         /// <summary>
@@ -1154,8 +1118,7 @@ namespace AxetTT37
             {
                 throw new System.Windows.Forms.AxHost.InvalidActiveXStateException("CallSendTone", System.Windows.Forms.AxHost.ActiveXInvokeKind.MethodInvoke)                ;
             }
-            bool pRetVal = this.ocx.CallSendTone(iTone, dwDuration);
-            return pRetVal;
+            return this.ocx.CallSendTone(iTone, dwDuration);
         }
     }
 }

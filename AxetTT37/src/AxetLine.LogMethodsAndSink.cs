@@ -18,8 +18,7 @@ namespace AxetTT37 {
             }
             // The control reports success or failure through this return value rather than by
             // throwing, so callers need to check it.
-            bool returnValue = this.ocx.CallTransfer();
-            return returnValue;
+            return this.ocx.CallTransfer();
         }
         
         /// <summary>
@@ -30,8 +29,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallUnhold", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallUnhold();
-            return returnValue;
+            return this.ocx.CallUnhold();
         }
         
         /// <summary>
@@ -41,8 +39,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallGetInfo", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallGetInfo();
-            return returnValue;
+            return this.ocx.CallGetInfo();
         }
         
         /// <summary>
@@ -53,32 +50,28 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogAdd", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogAdd(time, newStr);
-            return returnValue;
+            return this.ocx.TeleScopeLogAdd(time, newStr);
         }
         
         public virtual bool TeleScopeLogClear() {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogClear", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogClear();
-            return returnValue;
+            return this.ocx.TeleScopeLogClear();
         }
         
         public virtual bool TeleScopeLogCopy() {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogCopy", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogCopy();
-            return returnValue;
+            return this.ocx.TeleScopeLogCopy();
         }
         
         public virtual bool TeleScopeLogPrint() {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogPrint", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogPrint();
-            return returnValue;
+            return this.ocx.TeleScopeLogPrint();
         }
         
         /// <summary>
@@ -89,8 +82,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogUpdate", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogUpdate(newStr);
-            return returnValue;
+            return this.ocx.TeleScopeLogUpdate(newStr);
         }
         
         /// <summary>
@@ -102,8 +94,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.TeleScopeLogProperties(title, parentProp, indent);
         }
         
         /// <summary>
@@ -114,192 +105,168 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("TeleScopeLogLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.TeleScopeLogLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.TeleScopeLogLogProperties(title, parentProp, indent);
         }
         
         public virtual bool AboutLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("AboutLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.AboutLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.AboutLogProperties(title, parentProp, indent);
         }
         
         public virtual bool AddressLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("AddressLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.AddressLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.AddressLogProperties(title, parentProp, indent);
         }
         
         public virtual bool AddressCapabilitiesLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("AddressCapabilitiesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.AddressCapabilitiesLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.AddressCapabilitiesLogProperties(title, parentProp, indent);
         }
         
         public virtual bool AddressForwardLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("AddressForwardLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.AddressForwardLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.AddressForwardLogProperties(title, parentProp, indent);
         }
         
         public virtual bool AddressForwardParametersLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("AddressForwardParametersLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.AddressForwardParametersLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.AddressForwardParametersLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallCalledIDLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallCalledIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallCalledIDLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallCalledIDLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallCallerIDLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallCallerIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallCallerIDLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallCallerIDLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallConnectedIDLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallConnectedIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallConnectedIDLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallConnectedIDLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallGatherDigitsLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallGatherDigitsLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallGatherDigitsLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallGatherDigitsLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallMonitorDigitsLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallMonitorDigitsLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallMonitorDigitsLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallMonitorDigitsLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallMonitorMediaModesLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallMonitorMediaModesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallMonitorMediaModesLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallMonitorMediaModesLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallMonitorSilenceLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallMonitorSilenceLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallMonitorSilenceLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallMonitorSilenceLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallParametersLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallParametersLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallParametersLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallParametersLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallRedirectingIDLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallRedirectingIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallRedirectingIDLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallRedirectingIDLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CallRedirectionIDLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CallRedirectionIDLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CallRedirectionIDLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CallRedirectionIDLogProperties(title, parentProp, indent);
         }
         
         public virtual bool CommLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("CommLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.CommLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.CommLogProperties(title, parentProp, indent);
         }
         
         public virtual bool ConferenceLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("ConferenceLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.ConferenceLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.ConferenceLogProperties(title, parentProp, indent);
         }
         
         public virtual bool ConferenceParametersLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("ConferenceParametersLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.ConferenceParametersLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.ConferenceParametersLogProperties(title, parentProp, indent);
         }
         
         public virtual bool DeviceLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("DeviceLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.DeviceLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.DeviceLogProperties(title, parentProp, indent);
         }
         
         public virtual bool DeviceCapabilitiesLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("DeviceCapabilitiesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.DeviceCapabilitiesLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.DeviceCapabilitiesLogProperties(title, parentProp, indent);
         }
         
         public virtual bool DeviceMediaModesLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("DeviceMediaModesLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.DeviceMediaModesLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.DeviceMediaModesLogProperties(title, parentProp, indent);
         }
         
         public virtual bool ErrorLogProperties(string title, string parentProp, string indent) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("ErrorLogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.ErrorLogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.ErrorLogProperties(title, parentProp, indent);
         }
         
         /// <summary>
@@ -310,8 +277,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("LogProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.LogProperties(title, parentProp, indent);
-            return returnValue;
+            return this.ocx.LogProperties(title, parentProp, indent);
         }
         
         /// <summary>
@@ -322,8 +288,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("SetLocation", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            bool returnValue = this.ocx.SetLocation();
-            return returnValue;
+            return this.ocx.SetLocation();
         }
         
         /// <summary>
@@ -334,8 +299,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("DevSpecificString", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int returnValue = this.ocx.DevSpecificString(addressID, callHandle, sParams);
-            return returnValue;
+            return this.ocx.DevSpecificString(addressID, callHandle, sParams);
         }
         
         /// <summary>
@@ -346,8 +310,7 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("DevSpecificFeatureString", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int returnValue = this.ocx.DevSpecificFeatureString(feature, sParams);
-            return returnValue;
+            return this.ocx.DevSpecificFeatureString(feature, sParams);
         }
         
         /// <summary>
@@ -370,56 +333,49 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEERR", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEERR(iValue);
-            return returnValue;
+            return this.ocx.StringLINEERR(iValue);
         }
         
         public virtual string StringLINEBEARERMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEBEARERMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEBEARERMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINEBEARERMODE(iValue);
         }
         
         public virtual string StringLINETONEMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINETONEMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINETONEMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINETONEMODE(iValue);
         }
         
         public virtual string StringLINEADDRCAP(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEADDRCAP", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEADDRCAP(iValue);
-            return returnValue;
+            return this.ocx.StringLINEADDRCAP(iValue);
         }
         
         public virtual string StringLINECALLPARTYID(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECALLPARTYID", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECALLPARTYID(iValue);
-            return returnValue;
+            return this.ocx.StringLINECALLPARTYID(iValue);
         }
         
         public virtual string StringLINECALLINFOSTATE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECALLINFOSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECALLINFOSTATE(iValue);
-            return returnValue;
+            return this.ocx.StringLINECALLINFOSTATE(iValue);
         }
         
         public virtual string StringLINECALLSTATE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECALLSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECALLSTATE(iValue);
-            return returnValue;
+            return this.ocx.StringLINECALLSTATE(iValue);
         }
         
         /// <summary>
@@ -430,88 +386,77 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECALLSTATEMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECALLSTATEMODE(iState, iValue);
-            return returnValue;
+            return this.ocx.StringLINECALLSTATEMODE(iState, iValue);
         }
         
         public virtual string StringLINEBUSYMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEBUSYMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEBUSYMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINEBUSYMODE(iValue);
         }
         
         public virtual string StringLINEDIALTONEMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEDIALTONEMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEDIALTONEMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINEDIALTONEMODE(iValue);
         }
         
         public virtual string StringLINEDISCONNECTMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEDISCONNECTMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEDISCONNECTMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINEDISCONNECTMODE(iValue);
         }
         
         public virtual string StringLINESPECIALINFO(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINESPECIALINFO", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINESPECIALINFO(iValue);
-            return returnValue;
+            return this.ocx.StringLINESPECIALINFO(iValue);
         }
         
         public virtual string StringLINECALLORIGIN(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECALLORIGIN", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECALLORIGIN(iValue);
-            return returnValue;
+            return this.ocx.StringLINECALLORIGIN(iValue);
         }
         
         public virtual string StringLINECALLREASON(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECALLREASON", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECALLREASON(iValue);
-            return returnValue;
+            return this.ocx.StringLINECALLREASON(iValue);
         }
         
         public virtual string StringLINEMEDIAMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEMEDIAMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEMEDIAMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINEMEDIAMODE(iValue);
         }
         
         public virtual string StringLINETERMDEV(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINETERMDEV", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINETERMDEV(iValue);
-            return returnValue;
+            return this.ocx.StringLINETERMDEV(iValue);
         }
         
         public virtual string StringLINETERMMODE(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINETERMMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINETERMMODE(iValue);
-            return returnValue;
+            return this.ocx.StringLINETERMMODE(iValue);
         }
         
         public virtual string StringLINETERMSHARING(int iValue) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINETERMSHARING", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINETERMSHARING(iValue);
-            return returnValue;
+            return this.ocx.StringLINETERMSHARING(iValue);
         }
         
         /// <summary>
@@ -522,96 +467,84 @@ namespace AxetTT37 {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEADDRESSSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEADDRESSSTATE(param1);
-            return returnValue;
+            return this.ocx.StringLINEADDRESSSTATE(param1);
         }
         
         public virtual string StringLINEREMOVEFROMCONF(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEREMOVEFROMCONF", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEREMOVEFROMCONF(param1);
-            return returnValue;
+            return this.ocx.StringLINEREMOVEFROMCONF(param1);
         }
         
         public virtual string StringLINETRANSFERMODE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINETRANSFERMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINETRANSFERMODE(param1);
-            return returnValue;
+            return this.ocx.StringLINETRANSFERMODE(param1);
         }
         
         public virtual string StringLINEPARKMODE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEPARKMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEPARKMODE(param1);
-            return returnValue;
+            return this.ocx.StringLINEPARKMODE(param1);
         }
         
         public virtual string StringLINEFORWARDMODE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEFORWARDMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEFORWARDMODE(param1);
-            return returnValue;
+            return this.ocx.StringLINEFORWARDMODE(param1);
         }
         
         public virtual string StringLINEADDRFEATURE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEADDRFEATURE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEADDRFEATURE(param1);
-            return returnValue;
+            return this.ocx.StringLINEADDRFEATURE(param1);
         }
         
         public virtual string StringLINEANSWERMODE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEANSWERMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEANSWERMODE(param1);
-            return returnValue;
+            return this.ocx.StringLINEANSWERMODE(param1);
         }
         
         public virtual string StringLINECONNECTEDMODE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINECONNECTEDMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINECONNECTEDMODE(param1);
-            return returnValue;
+            return this.ocx.StringLINECONNECTEDMODE(param1);
         }
         
         public virtual string StringLINEOFFERINGMODE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEOFFERINGMODE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEOFFERINGMODE(param1);
-            return returnValue;
+            return this.ocx.StringLINEOFFERINGMODE(param1);
         }
         
         public virtual string StringLINEDEVCAPFLAGS(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEDEVCAPFLAGS", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEDEVCAPFLAGS(param1);
-            return returnValue;
+            return this.ocx.StringLINEDEVCAPFLAGS(param1);
         }
         
         public virtual string StringLINEDEVSTATE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEDEVSTATE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEDEVSTATE(param1);
-            return returnValue;
+            return this.ocx.StringLINEDEVSTATE(param1);
         }
         
         public virtual string StringLINEFEATURE(int param1) {
             if ((this.ocx == null)) {
                 throw new AxHost.InvalidActiveXStateException("StringLINEFEATURE", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string returnValue = this.ocx.StringLINEFEATURE(param1);
-            return returnValue;
+            return this.ocx.StringLINEFEATURE(param1);
         }
         
         /// <summary>
