@@ -22,7 +22,7 @@ namespace cyraTia
             // If the container has no point for this interface the call throws. m_ConnectionPoint
             // then stays null, so the next add_ runs Init again.
             m_ConnectionPointContainer.FindConnectionPoint(ref riid, out var ppCP);
-            m_ConnectionPoint = (IConnectionPoint)ppCP;
+            m_ConnectionPoint = ppCP;
             // A new list each time the connection is reopened; every helper from the earlier
             // connection was removed before that connection was released.
             m_aEventSinkHelpers = new ArrayList();

@@ -30,7 +30,7 @@ namespace cyraTia
             guidBytes[15] = 220;
             iid = new Guid(guidBytes);
             this.m_ConnectionPointContainer.FindConnectionPoint(ref iid, out connectionPoint);
-            this.m_ConnectionPoint = (IConnectionPoint)connectionPoint;
+            this.m_ConnectionPoint = connectionPoint;
             // A new list is made each time the connection point is obtained again, because the
             // last remove and Dispose set it to null.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -57,12 +57,12 @@ namespace cyraTia
             int cookie;
             // Advise runs before the helper is listed. If it throws, nothing is recorded, and the
             // list only ever holds helpers with valid cookies.
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             // The delegate is set after Advise. An event raised in between reaches a helper whose
             // delegate is still null, and it is dropped.
             helper.m_OnDoneDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -88,7 +88,7 @@ namespace cyraTia
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
                         // Helpers registered for other events keep this slot null and are skipped.
-                        if ((helper.m_OnDoneDelegate != null) && helper.m_OnDoneDelegate.Equals((object)handler))
+                        if ((helper.m_OnDoneDelegate != null) && helper.m_OnDoneDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             // The cookie stored at add time identifies this helper to the source,
@@ -98,7 +98,7 @@ namespace cyraTia
                             {
                                 // When the last subscription is gone, the connection point is
                                 // released and the list dropped, so the next add runs Init again.
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -129,10 +129,10 @@ namespace cyraTia
             }
             cyraTia.IetPlayEvents_SinkHelper helper = new IetPlayEvents_SinkHelper();
             int cookie;
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             helper.m_OnErrorDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -154,13 +154,13 @@ namespace cyraTia
                     for (; ; )
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
-                        if ((helper.m_OnErrorDelegate != null) && helper.m_OnErrorDelegate.Equals((object)handler))
+                        if ((helper.m_OnErrorDelegate != null) && helper.m_OnErrorDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((1 >= count))
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -190,10 +190,10 @@ namespace cyraTia
             }
             cyraTia.IetPlayEvents_SinkHelper helper = new IetPlayEvents_SinkHelper();
             int cookie;
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             helper.m_OnLoadedDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -214,13 +214,13 @@ namespace cyraTia
                     for (; ; )
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
-                        if ((helper.m_OnLoadedDelegate != null) && helper.m_OnLoadedDelegate.Equals((object)handler))
+                        if ((helper.m_OnLoadedDelegate != null) && helper.m_OnLoadedDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((1 >= count))
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -250,10 +250,10 @@ namespace cyraTia
             }
             cyraTia.IetPlayEvents_SinkHelper helper = new IetPlayEvents_SinkHelper();
             int cookie;
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             helper.m_OnLoopDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -274,13 +274,13 @@ namespace cyraTia
                     for (; ; )
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
-                        if ((helper.m_OnLoopDelegate != null) && helper.m_OnLoopDelegate.Equals((object)handler))
+                        if ((helper.m_OnLoopDelegate != null) && helper.m_OnLoopDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((1 >= count))
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -310,10 +310,10 @@ namespace cyraTia
             }
             cyraTia.IetPlayEvents_SinkHelper helper = new IetPlayEvents_SinkHelper();
             int cookie;
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             helper.m_OnTimerDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -334,13 +334,13 @@ namespace cyraTia
                     for (; ; )
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
-                        if ((helper.m_OnTimerDelegate != null) && helper.m_OnTimerDelegate.Equals((object)handler))
+                        if ((helper.m_OnTimerDelegate != null) && helper.m_OnTimerDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((1 >= count))
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -371,10 +371,10 @@ namespace cyraTia
             }
             cyraTia.IetPlayEvents_SinkHelper helper = new IetPlayEvents_SinkHelper();
             int cookie;
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             helper.m_OnWarningDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -395,13 +395,13 @@ namespace cyraTia
                     for (; ; )
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
-                        if ((helper.m_OnWarningDelegate != null) && helper.m_OnWarningDelegate.Equals((object)handler))
+                        if ((helper.m_OnWarningDelegate != null) && helper.m_OnWarningDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((1 >= count))
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -431,10 +431,10 @@ namespace cyraTia
             }
             cyraTia.IetPlayEvents_SinkHelper helper = new IetPlayEvents_SinkHelper();
             int cookie;
-            this.m_ConnectionPoint.Advise((object)helper, out cookie);
+            this.m_ConnectionPoint.Advise(helper, out cookie);
             helper.m_dwCookie = cookie;
             helper.m_OnLogDelegate = handler;
-            this.m_aEventSinkHelpers.Add((object)helper);
+            this.m_aEventSinkHelpers.Add(helper);
             }
         }
 
@@ -455,13 +455,13 @@ namespace cyraTia
                     for (; ; )
                     {
                         cyraTia.IetPlayEvents_SinkHelper helper = (cyraTia.IetPlayEvents_SinkHelper)this.m_aEventSinkHelpers[index];
-                        if ((helper.m_OnLogDelegate != null) && helper.m_OnLogDelegate.Equals((object)handler))
+                        if ((helper.m_OnLogDelegate != null) && helper.m_OnLogDelegate.Equals(handler))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((1 >= count))
                             {
-                                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                                 this.m_ConnectionPoint = null;
                                 this.m_aEventSinkHelpers = null;
                             }
@@ -506,12 +506,12 @@ namespace cyraTia
                     }
                     this.m_aEventSinkHelpers = null;
                 }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject((object)this.m_ConnectionPoint);
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
                 this.m_ConnectionPoint = null;
             }
             }
             // Runs outside the lock, whether or not anything was connected.
-            System.GC.SuppressFinalize((object)this);
+            System.GC.SuppressFinalize(this);
         }
     }
 }
