@@ -21,8 +21,8 @@ namespace cyraTia
             Guid riid = new Guid("d8b4646f-484e-4398-9fb4-8abe7ce1bfee");
             // If the container has no point for this interface the call throws. m_ConnectionPoint
             // then stays null, so the next add_ runs Init again.
-            m_ConnectionPointContainer.FindConnectionPoint(ref riid, out var ppCP);
-            m_ConnectionPoint = ppCP;
+            m_ConnectionPointContainer.FindConnectionPoint(ref riid, out var connectionPoint);
+            m_ConnectionPoint = connectionPoint;
             // A new list each time the connection is reopened; every helper from the earlier
             // connection was removed before that connection was released.
             m_aEventSinkHelpers = new ArrayList();
@@ -46,17 +46,17 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
                 // Advise hands the helper to the phone object as an event sink. If it throws, the
                 // helper is never added to the list, so the list holds only advised helpers.
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
+                m_ConnectionPoint.Advise(helper, out var cookie);
                 // Unadvise takes only this cookie, so it is kept on the helper that remove_ later
                 // finds by its delegate.
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
+                helper.m_dwCookie = cookie;
                 // Only this one delegate field is set. The other event fields on this helper stay
                 // null, which is how each remove_ tells which helpers belong to its event.
-                ietPhoneEvents_SinkHelper.m_OnDevSpecificDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                helper.m_OnDevSpecificDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -81,28 +81,28 @@ namespace cyraTia
                     return;
                 }
                 // count is read before any RemoveAt, and the loop exits right after a removal, so
-                // num never indexes past the shrinking list.
+                // index never runs past the shrinking list.
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
                     // Delegate Equals matches the same target and method, so a delegate newly
                     // built over the same object and method still finds the helper. Helpers made
                     // for other events have null here and are skipped.
-                    if (ietPhoneEvents_SinkHelper.m_OnDevSpecificDelegate != null && ietPhoneEvents_SinkHelper.m_OnDevSpecificDelegate.Equals(handler))
+                    if (helper.m_OnDevSpecificDelegate != null && helper.m_OnDevSpecificDelegate.Equals(handler))
                     {
-                        // Example: helpers A, B, C with B matching. num 0 misses, num 1 hits, and
-                        // B is removed and unadvised. count was 3, so the connection stays open
+                        // Example: helpers A, B, C with B matching. index 0 misses, index 1 hits,
+                        // and B is removed and unadvised. count was 3, so the connection stays open
                         // for A and C.
-                        m_aEventSinkHelpers.RemoveAt(num);
+                        m_aEventSinkHelpers.RemoveAt(index);
                         // The helper leaves the list before Unadvise runs, so it is out of the
                         // list even if Unadvise throws.
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         // count is the size before removal, so count <= 1 means the list has just
                         // become empty.
                         if (count <= 1)
@@ -120,10 +120,10 @@ namespace cyraTia
                     }
                     else
                     {
-                        // No match here; once num reaches count the handler was not subscribed to
+                        // No match here; once index reaches count the handler was not subscribed to
                         // this event.
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -149,11 +149,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnDigitDownDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnDigitDownDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -175,20 +175,20 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
                     // Helpers advised for any other event have a null OnDigitDown field and never
                     // match.
-                    if (ietPhoneEvents_SinkHelper.m_OnDigitDownDelegate != null && ietPhoneEvents_SinkHelper.m_OnDigitDownDelegate.Equals(handler))
+                    if (helper.m_OnDigitDownDelegate != null && helper.m_OnDigitDownDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -199,8 +199,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -225,11 +225,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnDigitUpDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnDigitUpDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -251,18 +251,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnDigitUpDelegate != null && ietPhoneEvents_SinkHelper.m_OnDigitUpDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnDigitUpDelegate != null && helper.m_OnDigitUpDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         // The count covers helpers of every event kind. Removing the last
                         // OnDigitUp handler keeps the connection open while any other event still
                         // has a subscriber.
@@ -276,8 +276,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -302,11 +302,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnErrorDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnErrorDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -328,18 +328,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnErrorDelegate != null && ietPhoneEvents_SinkHelper.m_OnErrorDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnErrorDelegate != null && helper.m_OnErrorDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -350,8 +350,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -376,11 +376,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnHandsetHookSwitchDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnHandsetHookSwitchDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -402,18 +402,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnHandsetHookSwitchDelegate != null && ietPhoneEvents_SinkHelper.m_OnHandsetHookSwitchDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnHandsetHookSwitchDelegate != null && helper.m_OnHandsetHookSwitchDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -424,8 +424,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -450,11 +450,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnSpeakerphoneHookSwitchDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnSpeakerphoneHookSwitchDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -476,18 +476,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnSpeakerphoneHookSwitchDelegate != null && ietPhoneEvents_SinkHelper.m_OnSpeakerphoneHookSwitchDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnSpeakerphoneHookSwitchDelegate != null && helper.m_OnSpeakerphoneHookSwitchDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -498,8 +498,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -524,11 +524,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnHeadsetHookSwitchDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnHeadsetHookSwitchDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -550,18 +550,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnHeadsetHookSwitchDelegate != null && ietPhoneEvents_SinkHelper.m_OnHeadsetHookSwitchDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnHeadsetHookSwitchDelegate != null && helper.m_OnHeadsetHookSwitchDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -572,8 +572,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -598,11 +598,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnHandsetVolumeDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnHandsetVolumeDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -624,18 +624,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnHandsetVolumeDelegate != null && ietPhoneEvents_SinkHelper.m_OnHandsetVolumeDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnHandsetVolumeDelegate != null && helper.m_OnHandsetVolumeDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -646,8 +646,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -672,11 +672,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnHandsetGainDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnHandsetGainDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -698,18 +698,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnHandsetGainDelegate != null && ietPhoneEvents_SinkHelper.m_OnHandsetGainDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnHandsetGainDelegate != null && helper.m_OnHandsetGainDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -720,8 +720,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -746,11 +746,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnSpeakerphoneVolumeDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnSpeakerphoneVolumeDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -772,18 +772,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnSpeakerphoneVolumeDelegate != null && ietPhoneEvents_SinkHelper.m_OnSpeakerphoneVolumeDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnSpeakerphoneVolumeDelegate != null && helper.m_OnSpeakerphoneVolumeDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -794,8 +794,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -820,11 +820,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnSpeakerphoneGainDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnSpeakerphoneGainDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -846,18 +846,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnSpeakerphoneGainDelegate != null && ietPhoneEvents_SinkHelper.m_OnSpeakerphoneGainDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnSpeakerphoneGainDelegate != null && helper.m_OnSpeakerphoneGainDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -868,8 +868,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -894,11 +894,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnHeadsetVolumeDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnHeadsetVolumeDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -920,18 +920,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnHeadsetVolumeDelegate != null && ietPhoneEvents_SinkHelper.m_OnHeadsetVolumeDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnHeadsetVolumeDelegate != null && helper.m_OnHeadsetVolumeDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -942,8 +942,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -968,11 +968,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnHeadsetGainDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnHeadsetGainDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -994,18 +994,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnHeadsetGainDelegate != null && ietPhoneEvents_SinkHelper.m_OnHeadsetGainDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnHeadsetGainDelegate != null && helper.m_OnHeadsetGainDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -1016,8 +1016,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -1042,11 +1042,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnPhoneStateDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnPhoneStateDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -1068,18 +1068,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnPhoneStateDelegate != null && ietPhoneEvents_SinkHelper.m_OnPhoneStateDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnPhoneStateDelegate != null && helper.m_OnPhoneStateDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -1090,8 +1090,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -1116,11 +1116,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnTAPIMessageDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnTAPIMessageDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -1142,18 +1142,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnTAPIMessageDelegate != null && ietPhoneEvents_SinkHelper.m_OnTAPIMessageDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnTAPIMessageDelegate != null && helper.m_OnTAPIMessageDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -1164,8 +1164,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -1190,11 +1190,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnTAPIReplyDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnTAPIReplyDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -1216,18 +1216,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnTAPIReplyDelegate != null && ietPhoneEvents_SinkHelper.m_OnTAPIReplyDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnTAPIReplyDelegate != null && helper.m_OnTAPIReplyDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -1238,8 +1238,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }
@@ -1264,11 +1264,11 @@ namespace cyraTia
                 {
                     Init();
                 }
-                IetPhoneEvents_SinkHelper ietPhoneEvents_SinkHelper = new IetPhoneEvents_SinkHelper();
-                m_ConnectionPoint.Advise(ietPhoneEvents_SinkHelper, out var pdwCookie);
-                ietPhoneEvents_SinkHelper.m_dwCookie = pdwCookie;
-                ietPhoneEvents_SinkHelper.m_OnLogDelegate = handler;
-                m_aEventSinkHelpers.Add(ietPhoneEvents_SinkHelper);
+                IetPhoneEvents_SinkHelper helper = new IetPhoneEvents_SinkHelper();
+                m_ConnectionPoint.Advise(helper, out var cookie);
+                helper.m_dwCookie = cookie;
+                helper.m_OnLogDelegate = handler;
+                m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -1289,18 +1289,18 @@ namespace cyraTia
                     return;
                 }
                 var count = m_aEventSinkHelpers.Count;
-                var num = 0;
+                var index = 0;
                 if (0 >= count)
                 {
                     return;
                 }
                 while (true)
                 {
-                    var ietPhoneEvents_SinkHelper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[num];
-                    if (ietPhoneEvents_SinkHelper.m_OnLogDelegate != null && ietPhoneEvents_SinkHelper.m_OnLogDelegate.Equals(handler))
+                    var helper = (IetPhoneEvents_SinkHelper)m_aEventSinkHelpers[index];
+                    if (helper.m_OnLogDelegate != null && helper.m_OnLogDelegate.Equals(handler))
                     {
-                        m_aEventSinkHelpers.RemoveAt(num);
-                        m_ConnectionPoint.Unadvise(ietPhoneEvents_SinkHelper.m_dwCookie);
+                        m_aEventSinkHelpers.RemoveAt(index);
+                        m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                         if (count <= 1)
                         {
                             Marshal.ReleaseComObject(m_ConnectionPoint);
@@ -1311,8 +1311,8 @@ namespace cyraTia
                     }
                     else
                     {
-                        num++;
-                        if (num >= count)
+                        index++;
+                        if (index >= count)
                         {
                             break;
                         }

@@ -14,8 +14,8 @@ namespace cyraTia
   private void Init()
   {
    IConnectionPoint pConnectionPoint = null;
-   System.Guid tmpguid = new System.Guid(new byte[] { 0x6c, 0xe, 0xe7, 0x9a, 0x25, 0x36, 0x2c, 0x43, 0xb0, 0x10, 0x41, 0x65, 0x65, 0x3f, 0xb9, 0x50 });
-   m_ConnectionPointContainer.FindConnectionPoint(ref tmpguid, out pConnectionPoint);
+   System.Guid iid = new System.Guid(new byte[] { 0x6c, 0xe, 0xe7, 0x9a, 0x25, 0x36, 0x2c, 0x43, 0xb0, 0x10, 0x41, 0x65, 0x65, 0x3f, 0xb9, 0x50 });
+   m_ConnectionPointContainer.FindConnectionPoint(ref iid, out pConnectionPoint);
    m_ConnectionPoint = pConnectionPoint;
    m_aEventSinkHelpers = new ArrayList();
   }
