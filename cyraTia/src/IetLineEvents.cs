@@ -289,12 +289,12 @@ namespace cyraTia {
         /// handler is therefore dropped silently rather than raising an error back into the COM
         /// source.
         /// </summary>
-        public void OnAddressForward(int a) {
+        public void OnAddressForward(int address) {
             // The field is read once for the test and again for the call. If another thread clears
             // the field between those two reads, the call can hit a null delegate; copying the
             // field to a local first would avoid that gap.
             if ((this.m_OnAddressForwardDelegate != null)) {
-                this.m_OnAddressForwardDelegate(a);
+                this.m_OnAddressForwardDelegate(address);
                 // This return exits right after the handler runs. Nothing follows the if block, so
                 // removing it would not change behaviour; it only keeps the shape of each method
                 // the same.
@@ -302,136 +302,136 @@ namespace cyraTia {
             }
         }
         
-        public void OnAddressState(int a, int b) {
+        public void OnAddressState(int address, int state) {
             if ((this.m_OnAddressStateDelegate != null)) {
-                this.m_OnAddressStateDelegate(a, b);
+                this.m_OnAddressStateDelegate(address, state);
                 return;
             }
         }
         
-        public void OnBusy(int a) {
+        public void OnBusy(int callHandle) {
             if ((this.m_OnBusyDelegate != null)) {
-                this.m_OnBusyDelegate(a);
+                this.m_OnBusyDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnCallBegin(int a) {
+        public void OnCallBegin(int callHandle) {
             if ((this.m_OnCallBeginDelegate != null)) {
-                this.m_OnCallBeginDelegate(a);
+                this.m_OnCallBeginDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnCalledID(int a) {
+        public void OnCalledID(int callHandle) {
             if ((this.m_OnCalledIDDelegate != null)) {
-                this.m_OnCalledIDDelegate(a);
+                this.m_OnCalledIDDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnCallEnd(int a) {
+        public void OnCallEnd(int callHandle) {
             if ((this.m_OnCallEndDelegate != null)) {
-                this.m_OnCallEndDelegate(a);
+                this.m_OnCallEndDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnCallerID(int a) {
+        public void OnCallerID(int callHandle) {
             if ((this.m_OnCallerIDDelegate != null)) {
-                this.m_OnCallerIDDelegate(a);
+                this.m_OnCallerIDDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnCallInfo(int a, int b) {
+        public void OnCallInfo(int callHandle, int callInfoState) {
             if ((this.m_OnCallInfoDelegate != null)) {
-                this.m_OnCallInfoDelegate(a, b);
+                this.m_OnCallInfoDelegate(callHandle, callInfoState);
                 return;
             }
         }
         
-        public void OnCallMediaModeChange(int a) {
+        public void OnCallMediaModeChange(int callHandle) {
             if ((this.m_OnCallMediaModeChangeDelegate != null)) {
-                this.m_OnCallMediaModeChangeDelegate(a);
+                this.m_OnCallMediaModeChangeDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnCallOwnerChange(int a) {
+        public void OnCallOwnerChange(int callHandle) {
             if ((this.m_OnCallOwnerChangeDelegate != null)) {
-                this.m_OnCallOwnerChangeDelegate(a);
+                this.m_OnCallOwnerChangeDelegate(callHandle);
                 return;
             }
         }
         
         /// <summary>
-        /// Arguments are forwarded in the same order they arrive: a is the call handle, then state,
+        /// Arguments are forwarded in the same order they arrive: the call handle, then state,
         /// state mode and privilege, as declared on the interface.
         /// </summary>
-        public void OnCallState(int a, int b, int c, int d) {
+        public void OnCallState(int callHandle, int state, int stateMode, int privilege) {
             if ((this.m_OnCallStateDelegate != null)) {
-                this.m_OnCallStateDelegate(a, b, c, d);
+                this.m_OnCallStateDelegate(callHandle, state, stateMode, privilege);
                 return;
             }
         }
         
-        public void OnConferenced(int a) {
+        public void OnConferenced(int callHandle) {
             if ((this.m_OnConferencedDelegate != null)) {
-                this.m_OnConferencedDelegate(a);
+                this.m_OnConferencedDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnConnected(int a) {
+        public void OnConnected(int callHandle) {
             if ((this.m_OnConnectedDelegate != null)) {
-                this.m_OnConnectedDelegate(a);
+                this.m_OnConnectedDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnConnectedID(int a) {
+        public void OnConnectedID(int callHandle) {
             if ((this.m_OnConnectedIDDelegate != null)) {
-                this.m_OnConnectedIDDelegate(a);
+                this.m_OnConnectedIDDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnDevSpecific(int a, int b, int c, int d) {
+        public void OnDevSpecific(int hDevice, int lParam1, int lParam2, int lParam3) {
             if ((this.m_OnDevSpecificDelegate != null)) {
-                this.m_OnDevSpecificDelegate(a, b, c, d);
+                this.m_OnDevSpecificDelegate(hDevice, lParam1, lParam2, lParam3);
                 return;
             }
         }
         
-        public void OnDevSpecificFeature(int a, int b, int c, int d) {
+        public void OnDevSpecificFeature(int hDevice, int lParam1, int lParam2, int lParam3) {
             if ((this.m_OnDevSpecificFeatureDelegate != null)) {
-                this.m_OnDevSpecificFeatureDelegate(a, b, c, d);
+                this.m_OnDevSpecificFeatureDelegate(hDevice, lParam1, lParam2, lParam3);
                 return;
             }
         }
         
-        public void OnDialing(int a) {
+        public void OnDialing(int callHandle) {
             if ((this.m_OnDialingDelegate != null)) {
-                this.m_OnDialingDelegate(a);
+                this.m_OnDialingDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnDialtone(int a) {
+        public void OnDialtone(int callHandle) {
             if ((this.m_OnDialtoneDelegate != null)) {
-                this.m_OnDialtoneDelegate(a);
+                this.m_OnDialtoneDelegate(callHandle);
                 return;
             }
         }
         
         /// <summary>
-        /// b stays a short all the way to the delegate, so the handler's delegate type must also
-        /// take a short in the second position.
+        /// digit stays a short all the way to the delegate, so the handler's delegate type must
+        /// also take a short in the second position.
         /// </summary>
-        public void OnDigitReceived(int a, short b, int c) {
+        public void OnDigitReceived(int callHandle, short digit, int tag) {
             if ((this.m_OnDigitReceivedDelegate != null)) {
-                this.m_OnDigitReceivedDelegate(a, b, c);
+                this.m_OnDigitReceivedDelegate(callHandle, digit, tag);
                 return;
             }
         }
@@ -440,23 +440,23 @@ namespace cyraTia {
         /// The string is forwarded as received. If the source sends an empty or null BSTR, that
         /// value is handed on unchanged; no check is made here.
         /// </summary>
-        public void OnDigitsGathered(int a, string b, int c, int d) {
+        public void OnDigitsGathered(int callHandle, string digits, int termination, int tag) {
             if ((this.m_OnDigitsGatheredDelegate != null)) {
-                this.m_OnDigitsGatheredDelegate(a, b, c, d);
+                this.m_OnDigitsGatheredDelegate(callHandle, digits, termination, tag);
                 return;
             }
         }
         
-        public void OnDigitsSent(int a) {
+        public void OnDigitsSent(int callHandle) {
             if ((this.m_OnDigitsSentDelegate != null)) {
-                this.m_OnDigitsSentDelegate(a);
+                this.m_OnDigitsSentDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnDisconnected(int a) {
+        public void OnDisconnected(int callHandle) {
             if ((this.m_OnDisconnectedDelegate != null)) {
-                this.m_OnDisconnectedDelegate(a);
+                this.m_OnDisconnectedDelegate(callHandle);
                 return;
             }
         }
@@ -472,23 +472,23 @@ namespace cyraTia {
             }
         }
         
-        public void OnHold(int a) {
+        public void OnHold(int callHandle) {
             if ((this.m_OnHoldDelegate != null)) {
-                this.m_OnHoldDelegate(a);
+                this.m_OnHoldDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnHoldPendingConference(int a) {
+        public void OnHoldPendingConference(int callHandle) {
             if ((this.m_OnHoldPendingConferenceDelegate != null)) {
-                this.m_OnHoldPendingConferenceDelegate(a);
+                this.m_OnHoldPendingConferenceDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnHoldPendingTransfer(int a) {
+        public void OnHoldPendingTransfer(int callHandle) {
             if ((this.m_OnHoldPendingTransferDelegate != null)) {
-                this.m_OnHoldPendingTransferDelegate(a);
+                this.m_OnHoldPendingTransferDelegate(callHandle);
                 return;
             }
         }
@@ -497,30 +497,30 @@ namespace cyraTia {
         /// The three values are line state followed by two extra parameters. They are passed on
         /// without interpretation, and no call handle is involved.
         /// </summary>
-        public void OnLineState(int a, int b, int c) {
+        public void OnLineState(int state, int param2, int param3) {
             if ((this.m_OnLineStateDelegate != null)) {
-                this.m_OnLineStateDelegate(a, b, c);
+                this.m_OnLineStateDelegate(state, param2, param3);
                 return;
             }
         }
         
-        public void OnProceeding(int a) {
+        public void OnProceeding(int callHandle) {
             if ((this.m_OnProceedingDelegate != null)) {
-                this.m_OnProceedingDelegate(a);
+                this.m_OnProceedingDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnToneSent(int a) {
+        public void OnToneSent(int callHandle) {
             if ((this.m_OnToneSentDelegate != null)) {
-                this.m_OnToneSentDelegate(a);
+                this.m_OnToneSentDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnIdle(int a) {
+        public void OnIdle(int callHandle) {
             if ((this.m_OnIdleDelegate != null)) {
-                this.m_OnIdleDelegate(a);
+                this.m_OnIdleDelegate(callHandle);
                 return;
             }
         }
@@ -539,55 +539,55 @@ namespace cyraTia {
             }
         }
         
-        public void OnOffering(int a) {
+        public void OnOffering(int callHandle) {
             if ((this.m_OnOfferingDelegate != null)) {
-                this.m_OnOfferingDelegate(a);
+                this.m_OnOfferingDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnRedirectingID(int a) {
+        public void OnRedirectingID(int callHandle) {
             if ((this.m_OnRedirectingIDDelegate != null)) {
-                this.m_OnRedirectingIDDelegate(a);
+                this.m_OnRedirectingIDDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnRedirectionID(int a) {
+        public void OnRedirectionID(int callHandle) {
             if ((this.m_OnRedirectionIDDelegate != null)) {
-                this.m_OnRedirectionIDDelegate(a);
+                this.m_OnRedirectionIDDelegate(callHandle);
                 return;
             }
         }
         
         /// <summary>
-        /// a is the ring count and b the ring mode, in the interface's order. This is one of the
-        /// events that carries no call handle.
+        /// count is the ring count and ringMode the ring mode, in the interface's order. This is
+        /// one of the events that carries no call handle.
         /// </summary>
-        public void OnRing(int a, int b) {
+        public void OnRing(int count, int ringMode) {
             if ((this.m_OnRingDelegate != null)) {
-                this.m_OnRingDelegate(a, b);
+                this.m_OnRingDelegate(count, ringMode);
                 return;
             }
         }
         
-        public void OnRingBack(int a) {
+        public void OnRingBack(int callHandle) {
             if ((this.m_OnRingBackDelegate != null)) {
-                this.m_OnRingBackDelegate(a);
+                this.m_OnRingBackDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnSilence(int a) {
+        public void OnSilence(int callHandle) {
             if ((this.m_OnSilenceDelegate != null)) {
-                this.m_OnSilenceDelegate(a);
+                this.m_OnSilenceDelegate(callHandle);
                 return;
             }
         }
         
-        public void OnSpecialInfo(int a) {
+        public void OnSpecialInfo(int callHandle) {
             if ((this.m_OnSpecialInfoDelegate != null)) {
-                this.m_OnSpecialInfoDelegate(a);
+                this.m_OnSpecialInfoDelegate(callHandle);
                 return;
             }
         }
@@ -596,16 +596,16 @@ namespace cyraTia {
         /// This is the widest event, with five ints passed straight through. Keep the order
         /// identical to the interface declaration, since the delegate receives them positionally.
         /// </summary>
-        public void OnTAPIMessage(int a, int b, int c, int d, int e) {
+        public void OnTAPIMessage(int callHandle, int message, int param1, int param2, int param3) {
             if ((this.m_OnTAPIMessageDelegate != null)) {
-                this.m_OnTAPIMessageDelegate(a, b, c, d, e);
+                this.m_OnTAPIMessageDelegate(callHandle, message, param1, param2, param3);
                 return;
             }
         }
         
-        public void OnTAPIReply(int a, int b, int c) {
+        public void OnTAPIReply(int param1, int param2, int param3) {
             if ((this.m_OnTAPIReplyDelegate != null)) {
-                this.m_OnTAPIReplyDelegate(a, b, c);
+                this.m_OnTAPIReplyDelegate(param1, param2, param3);
                 return;
             }
         }
@@ -614,9 +614,9 @@ namespace cyraTia {
         /// Log text is forwarded as is, with no trimming, null check or length limit on the string
         /// itself. Only the delegate is checked for null.
         /// </summary>
-        public void OnLog(string a) {
+        public void OnLog(string line) {
             if ((this.m_OnLogDelegate != null)) {
-                this.m_OnLogDelegate(a);
+                this.m_OnLogDelegate(line);
                 return;
             }
         }

@@ -48,11 +48,11 @@ namespace cyraTia
         /// The flag is passed by reference, so a handler can change it and the caller sees the new
         /// value when the call returns.
         /// </summary>
-        public void OnWarning(ref bool flag)
+        public void OnWarning(ref bool @continue)
         {
             if ((this.m_OnWarningDelegate != null))
             {
-                this.m_OnWarningDelegate(ref flag);
+                this.m_OnWarningDelegate(ref @continue);
             }
         }
         public void OnLog(string message)
