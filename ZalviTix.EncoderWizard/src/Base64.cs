@@ -397,7 +397,7 @@ namespace ZalviTix.EncoderWizard
 			nTemp = 0;
 			// This buffer is sized from the over-allocated encode buffer, not from k. The +100 and
 			// two bytes per 76 characters cover the inserted CR LF pairs.
-			nComputeResult = ( sOutputData.Length / 76 * 2 ) + sOutputData.Length + 100;
+			nComputeResult = ( sOutputData.Length / nLineLength * 2 ) + sOutputData.Length + 100;
 			byte[] sEncodedChars = new byte[nComputeResult];
 			nTemp = 0;
 			while( nProcessed < nTotalEncoded )
@@ -410,7 +410,7 @@ namespace ZalviTix.EncoderWizard
 				nOutLength++;
 				// A CR LF pair goes after every 76 encoded characters. That includes the last one
 				// when the length is an exact multiple of 76, so such output ends with CR LF.
-				if( nTemp >= 76 )
+				if( nTemp >= nLineLength )
 				{
 					sEncodedChars[nDest] = 13;
 					nDest++;

@@ -467,7 +467,7 @@ namespace ZalviTix.EncoderWizard
 					for(j=0;j<2;j++)
 					{
 						// An entry equal to NOT_HEX means the byte is not accepted as a hex digit.
-						if( Base16[baInputData[i+j]]==0xCA )
+						if( Base16[baInputData[i+j]]==NOT_HEX )
 						{
 							// An '=' followed by CR LF, or by a bare LF, is a soft line break.
 							// The break is skipped and nothing is written. Any other non-hex
@@ -708,7 +708,7 @@ namespace ZalviTix.EncoderWizard
 			}
 			else
 			{
-				return (byte)( (0x41 - 10) + bInput); // ANSI 'A'
+				return (byte)( (ANSI_A - 10) + bInput); // ANSI 'A'
 			}
 		}
 
