@@ -265,7 +265,7 @@ namespace ZalviTix.EncoderWizard
 			  byte[] caOutputData = new byte[sInputData.Length];
 			  for( int i = 0; i < sInputData.Length; i++ )
 			  {
-				  caOutputData[i] = (byte)( sInputData[i] & (char)0xff );
+				  caOutputData[i] = (byte)( sInputData[i] & 0xff );
 			  }
 			  return DecodeDataToFile( ref caOutputData, sFilename );
 		  }
@@ -498,7 +498,7 @@ namespace ZalviTix.EncoderWizard
 			byte[] caOutputData = new byte[sInputData.Length];
 			for( int i = 0; i < sInputData.Length; i++ )
 			{
-				caOutputData[i] = (byte)( sInputData[i] & (char)0xff );
+				caOutputData[i] = (byte)( sInputData[i] & 0xff );
 			}
 			return EncodeDataToFile( ref caOutputData, sFilename );
 		}
@@ -539,7 +539,7 @@ namespace ZalviTix.EncoderWizard
 				case (byte)'8' :
 				case (byte)'9' :
 				{
-					dData = (byte)( (int) ( ch ) + 4 );
+					dData = (byte)( ch + 4 );
 					break;
 				}
         case (byte)'A' :
@@ -569,7 +569,7 @@ namespace ZalviTix.EncoderWizard
         case (byte)'Y' :
         case (byte)'Z' :
 				{
-					dData = (byte)( (int) ( ch ) - (int) ( 'A' ) );
+					dData = (byte)( ch - 'A' );
 					break;
 				}
         case (byte)'a' :
@@ -599,17 +599,17 @@ namespace ZalviTix.EncoderWizard
         case (byte)'y' :
         case (byte)'z' :
 				{
-					dData = (byte)( (int) ( ch ) - (int) ( 'G' ) );
+					dData = (byte)( ch - 'G' );
 					break;
 				}
         case (byte)'+' :
 				{
-					dData = (byte)( (int) ( '>' ) );
+					dData = (byte)'>';
 					break;
 				}
         case (byte)'/' :
 				{
-					dData = (byte)( (int) ( '?' ) );
+					dData = (byte)'?';
 					break;
 				}
         case (byte)'=' :

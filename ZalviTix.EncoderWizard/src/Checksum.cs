@@ -41,7 +41,7 @@ namespace ZalviTix.EncoderWizard
 		/// </summary>
 		public byte Update( byte nByte )
 		{
-			this.nCheck += (int) nByte;
+			this.nCheck += nByte;
 			return this.CalculatedChecksum;
 		}
 

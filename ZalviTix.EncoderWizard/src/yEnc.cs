@@ -290,7 +290,7 @@ namespace ZalviTix.EncoderWizard
 							currbyte = (byte)((currbyte+64) % 256);
 							break;
 					}
-					naChunkEnc[linepos] = (byte)((currbyte));
+					naChunkEnc[linepos] = currbyte;
 					linepos++;	
 					encodeddatalen++;
 
@@ -1133,8 +1133,8 @@ namespace ZalviTix.EncoderWizard
 			{
 				// Line breaks and NULs are never data, because the encoder always escapes those
 				// bytes.
-				if ((strInputData[z] == (byte)0xd) || (strInputData[z] == (byte)0xa) 
-					|| (strInputData[z] == (byte)0x0))
+				if ((strInputData[z] == 0xd) || (strInputData[z] == 0xa) 
+					|| (strInputData[z] == 0x0))
 				{
 
 					z++;
