@@ -186,8 +186,7 @@ namespace ZalviTix.EncoderWizard
 
 			char[] sReturnChars = new char[aReturnData.Length];
 			Array.Copy( aReturnData, 0, sReturnChars, 0, sReturnChars.Length );
-			string sResult = new string( sReturnChars );
-			return sResult;
+			return new string( sReturnChars );
 		}
 
 		public bool DecodeDataFromFile( ref byte[] caOutputData, string sFilename )
@@ -286,8 +285,7 @@ namespace ZalviTix.EncoderWizard
 
 			char[] sReturnChars = new char[aReturnData.Length];
 			Array.Copy( aReturnData, 0, sReturnChars, 0, sReturnChars.Length );
-			string sResult = new string( sReturnChars );
-			return sResult;
+			return new string( sReturnChars );
 		}
 
 		public byte [] EncodeData( ref byte[] sInputDataArray )

@@ -59,15 +59,13 @@ namespace ZalviTix.EncoderWizard
     public byte ComputeChecksum( ref string sInputData )
 		{
 			byte[] baBytes = new byte[sInputData.Length];
-			byte nResult = 0;
 
 			for( int i = 0; i < sInputData.Length; i++ )
 			{
 				baBytes[i] = (byte)(sInputData[i] & 0xff);
 			}
 			
-			nResult = this.ComputeChecksum( ref baBytes );
-			return nResult;
+			return this.ComputeChecksum( ref baBytes );
 		}
 
 		public byte ComputeFileChecksum( string sFilename )
@@ -78,7 +76,6 @@ namespace ZalviTix.EncoderWizard
 				return 0;
 			
 			byte[] baInputData;
-			byte nResult = 0;
 
 			//open a filestream to the filename
 			try
@@ -94,8 +91,7 @@ namespace ZalviTix.EncoderWizard
 				throw e;
 			}
 
-			nResult = this.ComputeChecksum( ref baInputData );
-			return nResult;
+			return this.ComputeChecksum( ref baInputData );
 
 		}
 

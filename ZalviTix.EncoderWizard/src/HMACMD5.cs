@@ -47,7 +47,6 @@ namespace ZalviTix.EncoderWizard
 		public byte[] ComputeDigest(ref string sInputData, string sKey)
 		{
 			byte[] baInputData = new byte[sInputData.Length];
-			byte[] naDigest;
 			byte[] naKey = new byte[sKey.Length];
 			
 			for( int i=0; i < sKey.Length; ++i )
@@ -56,9 +55,7 @@ namespace ZalviTix.EncoderWizard
 			for( int i=0; i < sInputData.Length; ++i )
 				baInputData[i] = (byte) ( sInputData[i] & 0xff );
 
-			naDigest = ComputeDigest( ref baInputData, naKey );
-
-			return naDigest;
+			return ComputeDigest( ref baInputData, naKey );
 		}
 
 		public byte[] ComputeFileDigest( string sFilename, string sKey )
@@ -68,7 +65,7 @@ namespace ZalviTix.EncoderWizard
 			if( sFilename.Length == 0 )
 				return new byte[16];
 			
-			byte[] baInputData, naDigest;
+			byte[] baInputData;
 			byte[] naKey = new byte[sKey.Length];
 			
 			for( int i = 0; i < sKey.Length; ++i )
@@ -88,8 +85,7 @@ namespace ZalviTix.EncoderWizard
 				throw e;
 			}
 
-			naDigest = ComputeDigest( ref baInputData, naKey );
-			return naDigest;
+			return ComputeDigest( ref baInputData, naKey );
 		}
 
 
@@ -100,8 +96,7 @@ namespace ZalviTix.EncoderWizard
 			StringBuilder sb = new StringBuilder();
       for( int i = 0; i < naDigest.Length; ++i )
       {
-          string @sbyte = naDigest[i].ToString("x2");
-          sb.Append( @sbyte );
+          sb.Append( naDigest[i].ToString("x2") );
       }
       return sb.ToString();
 		}

@@ -49,7 +49,6 @@ namespace ZalviTix.EncoderWizard
 			int iCount;
 			
 			char[] aReturnCharArray;
-			string sReturnData;
 
 			for (iCount=0;iCount < sInputData.Length; iCount++)
 				aCharArray[iCount] = (byte) (sInputData[iCount] & 0xFF);
@@ -61,8 +60,7 @@ namespace ZalviTix.EncoderWizard
 			// char per encoded byte in the range 0 to 255.
 			Array.Copy(aCharArray, 0, aReturnCharArray, 0, aReturnCharArray.Length);
 			//Now we have a char[] array, just need to convert to string.
-			sReturnData = new string(aReturnCharArray);
-			return sReturnData;
+			return new string(aReturnCharArray);
 
 		}
 
@@ -82,7 +80,6 @@ namespace ZalviTix.EncoderWizard
 			int iCount;
 			
 			char[] aReturnCharArray;
-			string sReturnData;
 
 			for (iCount=0;iCount < sInputData.Length; iCount++)
 				aCharArray[iCount] = (byte) (sInputData[iCount] & 0xFF);
@@ -92,8 +89,7 @@ namespace ZalviTix.EncoderWizard
 			aReturnCharArray = new char[aCharArray.Length];
 			Array.Copy(aCharArray, 0, aReturnCharArray, 0, aReturnCharArray.Length);
 			//Now we have a char[] array, just need to convert to string.
-			sReturnData = new string(aReturnCharArray);
-			return sReturnData;
+			return new string(aReturnCharArray);
 
 		}
 		/// <summary>
