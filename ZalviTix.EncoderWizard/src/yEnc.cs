@@ -125,7 +125,7 @@ namespace ZalviTix.EncoderWizard
 			byte[] naChunkEnc = new byte[260];
 
 			byte currbyte;
-			int i = 128;
+			int linelength = 128;
 			int encdatalen = 0;
 			int begin = 0, end = 0;
 			int pos = 0;
@@ -143,7 +143,7 @@ namespace ZalviTix.EncoderWizard
 			//Need to build a buffer that will hold the entire outcome, otherwise we will generate excessive heap space with a byte[] array.
 
 			//Generate the pre-header.
-			i = 128;
+			linelength = 128;
 			// The size= value in a multi-part header is fulllen, the whole file's byte count,
 			// while the trailer's size= is this part's byte count.
 			lenleft = naInputData.Length;
@@ -154,7 +154,7 @@ namespace ZalviTix.EncoderWizard
 			if (part == 0)
 			{
 				//Non-multipart
-				sPreHeader = "=ybegin line=" + i.ToString() + " size=" + lenleft.ToString() + " name=" + postname + "\r\n";
+				sPreHeader = "=ybegin line=" + linelength.ToString() + " size=" + lenleft.ToString() + " name=" + postname + "\r\n";
 				//Add the header....
 				byte[] tempalldata;
 				if (encdatalen + sPreHeader.Length > allocatedlen)
@@ -192,7 +192,7 @@ namespace ZalviTix.EncoderWizard
 				// In the multi-part case this header is followed by an =ypart line. The decoder
 				// always skips the line right after the header, so the order of these two lines
 				// must stay as it is.
-				sPreHeader = "=ybegin part=" + part.ToString() + " line=" + i.ToString() + 
+				sPreHeader = "=ybegin part=" + part.ToString() + " line=" + linelength.ToString() + 
 					" size=" + fulllen.ToString() + " name=" + postname + "\r\n";
 
 				byte[] tempalldata;
@@ -291,7 +291,7 @@ namespace ZalviTix.EncoderWizard
 					encodeddatalen++;
 
 					//Check for bursted data...
-					if ((encodeddatalen >= i) | ((datalen == 0) & (chunksize == 0)))
+					if ((encodeddatalen >= linelength) | ((datalen == 0) & (chunksize == 0)))
 					{
 						naChunkEnc[linepos] = 0xd;
 						linepos++;
@@ -718,7 +718,7 @@ namespace ZalviTix.EncoderWizard
 			string sEncodedData = "";
 			int lineend = 0;
 			int i = 0;
-			int ln = 0, datalen = 0, partcrc = 0, crc = 0;
+			int filesize = 0, datalen = 0, partcrc = 0, crc = 0;
 			string part;
 
 			//Detect what should be ybegin
@@ -760,7 +760,7 @@ namespace ZalviTix.EncoderWizard
 				{
 					// Parts are looked up as 1, 2, 3 and so on. The loop ends at the first number
 					// that is missing, so any parts after a gap are ignored.
-					bReturn = FindPartfromData(ref sInputData, currentpart, ref startpos, ref endpos, ref datalen, ref ln, ref partcrc, ref crc, ref sFileName);
+					bReturn = FindPartfromData(ref sInputData, currentpart, ref startpos, ref endpos, ref datalen, ref filesize, ref partcrc, ref crc, ref sFileName);
 					iCRC = crc;
 					
 					if (bReturn)
@@ -790,12 +790,12 @@ namespace ZalviTix.EncoderWizard
 					}
 				}
 				//Should be decoded, but we need to check the data size.
-				if ((fulldecode.Length != ln) && (ln != -1))
+				if ((fulldecode.Length != filesize) && (filesize != -1))
 					bDataGOOD = false;
 				return fulldecode;
 			} 
 
-			bDataGOOD = FindPartfromData(ref sInputData, ref startpos, ref endpos, ref ln, ref partcrc, ref crc, ref sFileName);
+			bDataGOOD = FindPartfromData(ref sInputData, ref startpos, ref endpos, ref filesize, ref partcrc, ref crc, ref sFileName);
 			iCRC = crc;
 			
 			if (bDataGOOD)
@@ -806,9 +806,9 @@ namespace ZalviTix.EncoderWizard
 				bDataGOOD = DecodePartfromData(ref part, ref sDecodedData, ref partcrc, ref myCRC);
 				if (bDataGOOD) 
 				{
-					// ln here is the trailer size=, and crc its crc32= (-1 when absent). The
+					// filesize here is the trailer size=, and crc its crc32= (-1 when absent). The
 					// header and trailer sizes were already compared in FindPartfromData.
-					if (((ln != sDecodedData.Length) && (ln != -1)) || ((crc != -1) && (crc != myCRC.CalculatedCRC)))
+					if (((filesize != sDecodedData.Length) && (filesize != -1)) || ((crc != -1) && (crc != myCRC.CalculatedCRC)))
 						bDataGOOD = false;
 					else
 					{
@@ -888,13 +888,13 @@ namespace ZalviTix.EncoderWizard
 		/// first =yend trailer after it and returns the data span between them. The data starts two
 		/// lines after the header, because the =ypart line is skipped.
 		/// </summary>
-		private bool FindPartfromData(ref string strEncodedData, int PartRequested, ref int start, ref int end, ref int datalen, ref int linelen, ref int crc, ref int crc32, ref string currentname)
+		private bool FindPartfromData(ref string strEncodedData, int PartRequested, ref int start, ref int end, ref int datalen, ref int filesize, ref int crc, ref int crc32, ref string currentname)
 		{
 			//Search through the data and find the part requested and 
 			//tunnel to it.  Then extract the data...
 			bool returnvalue = false;
-			int startpos = 0, posheaders = 0, ln1 = 0, loop = 0;
-			int postempcheck = 0;
+			int startpos = 0, posheaders = 0, numberpos = 0, loop = 0;
+			int partnumber = 0;
 	
 			string header, footer, part;
 	
@@ -914,32 +914,32 @@ namespace ZalviTix.EncoderWizard
 
 				startpos += 2; //Position at the first pos of the data.
 				//Make sure this is a multipart file.
-				ln1 = header.IndexOf(" part=");
-				if (ln1 != -1)
+				numberpos = header.IndexOf(" part=");
+				if (numberpos != -1)
 				{
-					ln1 += 6; //Hopefully the next character.
+					numberpos += 6; //Hopefully the next character.
 					//Now find the next space...complete the search for the number
-					if (ln1 < header.Length)
+					if (numberpos < header.Length)
 					{
 						//Find where the number ends...good but inefficient
-						loop = header.IndexOf(" ", ln1);
+						loop = header.IndexOf(" ", numberpos);
 						if (loop != -1)
 						{
-							part = header.Substring(ln1, loop-ln1);
+							part = header.Substring(numberpos, loop-numberpos);
 							if (part.Length > 0)
 							{
 								// int.Parse throws if the text between part= and the next space is
 								// not a decimal number.
-								postempcheck = int.Parse(part);
-								if (postempcheck == PartRequested)
+								partnumber = int.Parse(part);
+								if (partnumber == PartRequested)
 								{
 									//Found the part ok, do other stuff...
 									returnvalue = true;
 									//Found the piece...now we need to find the size and name.
 									if (getvalue(ref header, " size=", ref part)) 
-										linelen = int.Parse(part);
+										filesize = int.Parse(part);
 									else
-										linelen = -1;
+										filesize = -1;
 									if (getvalue(ref header, " name=", ref part)) 
 										currentname = part;
 									else
@@ -966,22 +966,22 @@ namespace ZalviTix.EncoderWizard
 				footer = ReadDataLine(ref strEncodedData, posheaders+2, ref loop);
 				
 				//Find the part member to see if this is the right one
-				ln1 = footer.IndexOf(" part=");
-				if (ln1 != -1)
+				numberpos = footer.IndexOf(" part=");
+				if (numberpos != -1)
 				{
-					ln1 += 6; //Hopefully the next character.
+					numberpos += 6; //Hopefully the next character.
 					//Now find the next space...complete the search for the number
-					if (ln1 < footer.Length)
+					if (numberpos < footer.Length)
 					{
 						//Find where the number ends...good but inefficient
-						loop = footer.IndexOf(" ", ln1);
+						loop = footer.IndexOf(" ", numberpos);
 						if (loop != -1)
 						{
-							part = footer.Substring(ln1, loop-ln1);
+							part = footer.Substring(numberpos, loop-numberpos);
 							if (part.Length > 0)
 							{
-								postempcheck = int.Parse(part);
-								if (postempcheck == PartRequested)
+								partnumber = int.Parse(part);
+								if (partnumber == PartRequested)
 								{
 									//Found the part ok, do other stuff...
 									returnvalue = true;
@@ -1018,14 +1018,14 @@ namespace ZalviTix.EncoderWizard
 		/// =yend, and fails when the header and trailer size= values differ. Both are -1 when they
 		/// are absent.
 		/// </summary>
-		private bool FindPartfromData(ref string strEncodedData, ref int start, ref int end, ref int linelen, ref int crc, ref int crc32, ref string filename)
+		private bool FindPartfromData(ref string strEncodedData, ref int start, ref int end, ref int filesize, ref int crc, ref int crc32, ref string filename)
 		{
 			int startpos;
 			int endpos;
 			int datalen;
 			string header;
 			string footer;
-			string parthoot = "";
+			string value = "";
 			int datapos = 0;
 
 			startpos = strEncodedData.IndexOf("=ybegin");
@@ -1036,14 +1036,14 @@ namespace ZalviTix.EncoderWizard
 			header = ReadDataLine(ref strEncodedData, startpos, ref datapos);
 			// The data starts right after the header line and its CRLF.
 			startpos = startpos + header.Length+2;
-			if (!getvalue(ref header, " size=", ref parthoot))
+			if (!getvalue(ref header, " size=", ref value))
 				datalen = -1;
 			else
-				datalen = int.Parse(parthoot);
-			if (!getvalue(ref header, " name=", ref parthoot))
+				datalen = int.Parse(value);
+			if (!getvalue(ref header, " name=", ref value))
 				filename = "SSI";
 			else
-				filename = parthoot;
+				filename = value;
 
 			//Bulletproof this end a bit
 			endpos = strEncodedData.IndexOf("\r\n=yend", startpos);
@@ -1054,22 +1054,22 @@ namespace ZalviTix.EncoderWizard
 
 			footer = ReadDataLine(ref strEncodedData, endpos+2, ref datapos);
 
-			if (getvalue(ref footer, " size=", ref parthoot))
-				linelen = int.Parse(parthoot);
+			if (getvalue(ref footer, " size=", ref value))
+				filesize = int.Parse(value);
 			else
-				linelen = -1;
+				filesize = -1;
 
-			if (getvalue(ref footer, " pcrc32=", ref parthoot))
-				crc = int.Parse(parthoot, System.Globalization.NumberStyles.HexNumber);
+			if (getvalue(ref footer, " pcrc32=", ref value))
+				crc = int.Parse(value, System.Globalization.NumberStyles.HexNumber);
 			else
 				crc = -1;
 
-			if (getvalue(ref footer, " crc32=", ref parthoot))
-				crc32 = int.Parse(parthoot, System.Globalization.NumberStyles.HexNumber);
+			if (getvalue(ref footer, " crc32=", ref value))
+				crc32 = int.Parse(value, System.Globalization.NumberStyles.HexNumber);
 			else
 				crc32 = -1;
 
-			if (datalen != linelen)
+			if (datalen != filesize)
 			{
 				return false;
 			}
@@ -1113,7 +1113,7 @@ namespace ZalviTix.EncoderWizard
 			byte[] helper;
 
 			const int ResizeData = 10000;
-			int i = ResizeData;
+			int allocatedlen = ResizeData;
 
 			int offset = 0, j = 0, extlen;
 			CRC32 mydataCRC = new CRC32(unlockCode);
@@ -1122,7 +1122,7 @@ namespace ZalviTix.EncoderWizard
 			mydataCRC.Init();
 
 			extlen = strEncodedData.Length;
-			myRawData = new byte[i];
+			myRawData = new byte[allocatedlen];
 
 			strInputData = strEncodedData;
 			while (j < extlen)
@@ -1164,13 +1164,13 @@ namespace ZalviTix.EncoderWizard
 				j++;
 				// The buffer grows in 10000-byte steps when it is full. aLocation is kept equal to
 				// offset.
-				if (offset + 1 > i)
+				if (offset + 1 > allocatedlen)
 				{
 					//Adjustment
 					helper = myRawData;
-					i = offset + ResizeData;
+					allocatedlen = offset + ResizeData;
 
-					myRawData = new byte[i];
+					myRawData = new byte[allocatedlen];
 					Array.Copy (helper, 0, myRawData, 0, helper.Length);
 					aLocation = offset;
 				}
