@@ -725,7 +725,7 @@ namespace ZalviTix.SMTPWizard
 		private bool DoMail(string body)
 		{
 			string sSend	= "";
-			int i, cutoff = 0, total2=0;
+			int i, cutoff = 0, sentSinceEvent=0;
 			int MaxTempLen	= body.Length;
 			int BytesProcessed	= 0;
 			int MaxLineLen	= 1022;				//we are reading line by line instead of stream by stream
@@ -761,12 +761,12 @@ namespace ZalviTix.SMTPWizard
 					if(!SendCommand(sSend)){return false;}							//new method
 				}
 				BytesProcessed	+=sSend.Length;
-				total2	+= sSend.Length;
+				sentSinceEvent	+= sSend.Length;
 				// A progress event fires each time more than 750 characters have been counted
 				// since the last event, and the counter then restarts at zero.
-				if(total2 > 750)
+				if(sentSinceEvent > 750)
 				{
-					total2=0;
+					sentSinceEvent=0;
 					if(this.OnMessageSendProgress != null)					
 					{
 						this.OnMessageSendProgress(BytesProcessed, MaxTempLen);
@@ -805,7 +805,7 @@ namespace ZalviTix.SMTPWizard
 			// The sender and each recipient address are wrapped in angle brackets, as MAIL FROM
 			// and RCPT TO expect.
 			string s					= String.Format("<{0}>",Message.From.EmailAddress);
-			string dusero				= "";
+			string sRecipient				= "";
 			if(DoMailFrom(s))
 			{
 				bool blError;
@@ -815,9 +815,9 @@ namespace ZalviTix.SMTPWizard
 				// the address, and setting it to false disconnects and stops the send.
 				for(int i=0;i<Message.TO.Count;i++)
 				{
-					dusero					= String.Format("<{0}>",Message.TO[i].EmailAddress);
+					sRecipient					= String.Format("<{0}>",Message.TO[i].EmailAddress);
 					if(!DoRecipientTo(
-						dusero,
+						sRecipient,
 						"",										
 						""))
 					{
@@ -836,9 +836,9 @@ namespace ZalviTix.SMTPWizard
 
 						if(!blError)		//User wants to cancel operation. Close the connection.
 						{
-							dusero					= "Operation cancelled due to recipient failure(s). Connection is now closed!";
+							sRecipient					= "Operation cancelled due to recipient failure(s). Connection is now closed!";
 							Disconnect();
-							lastErrorDescription	= dusero;
+							lastErrorDescription	= sRecipient;
 							return false;
 						}
 					}else
@@ -849,9 +849,9 @@ namespace ZalviTix.SMTPWizard
 						
 				for(int i=0;i<Message.CC.Count;i++)
 				{
-					dusero					= String.Format("<{0}>",Message.CC[i].EmailAddress);
+					sRecipient					= String.Format("<{0}>",Message.CC[i].EmailAddress);
 					if(!DoRecipientTo(
-						dusero,
+						sRecipient,
 						"",	
 						""))
 					{
@@ -870,9 +870,9 @@ namespace ZalviTix.SMTPWizard
 
 						if(!blError)		//User wants to cancel operation. Close the connection.
 						{
-							dusero					= "Operation cancelled due to recipient failure(s). Connection is now closed!";
+							sRecipient					= "Operation cancelled due to recipient failure(s). Connection is now closed!";
 							Disconnect();
-							lastErrorDescription	= dusero;
+							lastErrorDescription	= sRecipient;
 							return false;
 						}
 						
@@ -884,9 +884,9 @@ namespace ZalviTix.SMTPWizard
 						
 				for(int i=0;i<Message.BCC.Count;i++)
 				{
-					dusero					= String.Format("<{0}>",Message.BCC[i].EmailAddress);
+					sRecipient					= String.Format("<{0}>",Message.BCC[i].EmailAddress);
 					if(!DoRecipientTo(
-						dusero,
+						sRecipient,
 						"",								
 						""))
 					{
@@ -905,9 +905,9 @@ namespace ZalviTix.SMTPWizard
 
 						if(!blError)		//User wants to cancel operation. Close the connection.
 						{
-							dusero					= "Operation cancelled due to recipient failure(s). Connection is now closed!";
+							sRecipient					= "Operation cancelled due to recipient failure(s). Connection is now closed!";
 							Disconnect();
-							lastErrorDescription	= dusero;
+							lastErrorDescription	= sRecipient;
 							return false;
 						}
 					}else
@@ -974,7 +974,7 @@ namespace ZalviTix.SMTPWizard
 			System.Text.StringBuilder RetData	= new System.Text.StringBuilder();
 			string Accumulator		= "";
 			int cnt					= 0;
-			int li					= 0;
+			int nRead					= 0;
 			TimedOut				= false;
 			Data					= "";
 			bool bCheckNow			= false;
@@ -984,14 +984,14 @@ namespace ZalviTix.SMTPWizard
 			while(cnt==0)
 			{
 				bCheckNow = false;
-				// li stays above zero after a byte has been read, so the next byte is read at once
+				// nRead stays above zero after a byte has been read, so the next byte is read at once
 				// without asking DataAvailable first.
-				if((DataAvailable())||(li>0))										//Loop only if their is data and we still have not read it...
+				if((DataAvailable())||(nRead>0))										//Loop only if their is data and we still have not read it...
 				{
 					try
 					{
-						li	= ReadData(ref Accumulator, 1);
-						if(li>0)
+						nRead	= ReadData(ref Accumulator, 1);
+						if(nRead>0)
 						{
 							RetData.Append(Accumulator);
 							// The timeout restarts with every byte received, so socketWaitTime
