@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The program's shared state, which the main form's handlers read and write across its files
-''' (Form1.6.vb imports it by this name).
+''' (Form1.MenuItems.vb imports it by this name).
 ''' </summary>
 Module PVSE_TeleTact_Priv
     ''' <summary>True once Form1_Load has run, so designer-time CheckLoop events are ignored.</summary>
