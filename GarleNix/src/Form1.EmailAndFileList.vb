@@ -12,14 +12,13 @@ Partial Public Class Form1
 
         On Error GoTo ErrorHandler
         Dim objSMTPMessage As New SMTPMessage
-        Dim TO_email, fromemail, subject_line As String
+        Dim TO_email, fromemail As String
 
         Dim port As Integer
         Dim serverp As String
 
         TO_email = ComboBox1.Text
         fromemail = Form2.RichTextBox6.Text
-        subject_line = txt_emailheader.Text
 
         Dim username As String = Form2.RichTextBox_username.Text
         Dim password As String = Form2.RichTextBox13.Text
@@ -374,9 +373,6 @@ ErrorHandler:
 
     End Sub
     Private Sub lbx_display2_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lbx_display2.DragDrop
-        Dim dropped_file As Object
-        dropped_file = e.Data.GetData(GetType(System.String))
-
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim dropped_files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
             If dropped_files IsNot Nothing Then

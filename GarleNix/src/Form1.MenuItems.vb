@@ -430,10 +430,8 @@ ErrorHandler:
 
     End Sub
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        Dim startup_path As String
         lbx_display.Items.Add("Exe path: " & Application.ExecutablePath)
         lbx_display.Items.Add("Local user path: " & Application.LocalUserAppDataPath)
-        startup_path = Application.StartupPath.ToString
         lbx_display.Items.Add(Application.LocalUserAppDataPath & "\Resources\Beep2.wav")
         lbx_display.TopIndex = lbx_display.Items.Count - 1
 
@@ -481,7 +479,6 @@ ErrorHandler:
     Private Sub MarkasdoneToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkasdoneToolStripMenuItem.Click
         On Error GoTo ErrorHandler
         Dim ACTIVEFILENEW As String
-        Dim NEWFILE As String
         Dim SELECTED As String
         ' Drops the last four characters and appends a suffix, so "C:\dictations\memo.wav" becomes
         ' "C:\dictations\memo_done.wav". This assumes a four-character extension. A name shorter
@@ -490,7 +487,6 @@ ErrorHandler:
         ' If nothing is selected, SelectedIndex is -1 and this line raises an error. Nothing is
         ' then copied and the list is unchanged.
         SELECTED = lbx_display2.Items(lbx_display2.SelectedIndex)
-        NEWFILE = "C:\Program Files\EVBENOR Dictate\Sounds\encrypted.wav"
         ' File.Copy does not overwrite. If the _done file already exists, the error is logged and
         ' the steps below are skipped, so the list keeps its old entry. The source file stays on
         ' disk.
@@ -509,13 +505,11 @@ ErrorHandler:
     Private Sub MarkaspendingToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkaspendingToolStripMenuItem.Click
         On Error GoTo ErrorHandler
         Dim ACTIVEFILENEW As String
-        Dim NEWFILE As String
         Dim SELECTED As String
         ' Same steps as marking done, with "_pending.wav" as the suffix. For example, "memo.wav"
         ' becomes "memo_pending.wav".
         ACTIVEFILENEW = Mid(ACTIVEFILENAME, 1, Len(ACTIVEFILENAME) - 4) & "_pending.wav"
         SELECTED = lbx_display2.Items(lbx_display2.SelectedIndex)
-        NEWFILE = "C:\Program Files\EVBENOR Dictate\Sounds\encrypted.wav"
         File.Copy(SELECTED, ACTIVEFILENEW)
         ACTIVEFILENAME = ACTIVEFILENEW
         lbx_display2.Items.RemoveAt(Val(TextBox_selected.Text))

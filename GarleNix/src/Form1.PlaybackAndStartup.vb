@@ -487,10 +487,6 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
 
-        Dim x As String
-
-        x = ACTIVEFILENAME
-
         FileCrypto1.Password = "Password1"
 
 

@@ -21,8 +21,7 @@ Partial Public Class Form1
     Private Sub MedicalDictationwebToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MedicalDictationwebToolStripMenuItem.Click
         ' A failure to start the browser is written to the log list, not shown in a message box.
         On Error GoTo ERR_Handler
-        Dim iPid As System.Diagnostics.Process
-        iPid = System.Diagnostics.Process.Start("http://www.vendor-website.example")
+        System.Diagnostics.Process.Start("http://www.vendor-website.example")
         Exit Sub
 ERR_Handler:
         lbx_display.Items.Add(Err.Description)
@@ -456,9 +455,8 @@ ERR_Handler:
 
     Private Sub Template1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Template1ToolStripMenuItem.Click
         On Error GoTo ERR_Handler
-        Dim iPid As Process
         ' Opens the template through its file association, then switches to the compact player.
-        iPid = System.Diagnostics.Process.Start("C:\Program Files\EVBENOR Dictate\Templates\template1.doc")
+        System.Diagnostics.Process.Start("C:\Program Files\EVBENOR Dictate\Templates\template1.doc")
         ToolStripButton11_Click(100, e)
         Exit Sub
 ERR_Handler:
@@ -484,8 +482,7 @@ ERR_Handler:
 
     Private Sub Template2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Template2ToolStripMenuItem.Click
         On Error GoTo ERR_Handler
-        Dim iPid As Process
-        iPid = System.Diagnostics.Process.Start("C:\Program Files\EVBENOR Dictate\Templates\template2.doc")
+        System.Diagnostics.Process.Start("C:\Program Files\EVBENOR Dictate\Templates\template2.doc")
         ToolStripButton11_Click(100, e)
         Exit Sub
 ERR_Handler:
@@ -496,8 +493,7 @@ ERR_Handler:
 
     Private Sub Template3ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Template3ToolStripMenuItem.Click
         On Error GoTo ERR_Handler
-        Dim iPid As Process
-        iPid = System.Diagnostics.Process.Start("C:\Program Files\EVBENOR Dictate\Templates\template3.doc")
+        System.Diagnostics.Process.Start("C:\Program Files\EVBENOR Dictate\Templates\template3.doc")
         ToolStripButton11_Click(100, e)
         Exit Sub
 ERR_Handler:

@@ -17,11 +17,8 @@ Namespace My
             ' No arguments makes Item(0) throw; err then skips the item lines silently.
             On Error GoTo err
 
-            Dim dimm As String
-            dimm = e.CommandLine.Count
-
             ' This default Form1 becomes the main form, so these entries persist.
-            Form1.lbx_display.Items.Add("Command line count: " & dimm)
+            Form1.lbx_display.Items.Add("Command line count: " & e.CommandLine.Count)
 
             Form1.lbx_display.Items.Add("Command line item string: " & e.CommandLine.Item(0).ToString)
             Form1.lbx_display.Items.Add("Command line item: " & e.CommandLine.Item(0))
