@@ -15,14 +15,14 @@ Partial Public Class Form1
         Dim TO_email, fromemail As String
 
         Dim port As Integer
-        Dim serverp As String
+        Dim server As String
 
         TO_email = ComboBox1.Text
         fromemail = Form2.RichTextBox6.Text
 
         Dim username As String = Form2.RichTextBox_username.Text
         Dim password As String = Form2.RichTextBox13.Text
-        serverp = Form2.RichTextBox_server.Text
+        server = Form2.RichTextBox_server.Text
         port = Val(Form2.RichTextBox_port.Text)
 
         If cbo_priority.Text = "Normal" Then
@@ -43,7 +43,7 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        If username = "" Or password = "" Or serverp = "" Or port = 0 Then
+        If username = "" Or password = "" Or server = "" Or port = 0 Then
             MsgBox("Some server settings are missing. Please enter the correct details in Tools > Settings - Email tab")
             Exit Sub
 
@@ -66,7 +66,7 @@ Partial Public Class Form1
         End If
 
 
-        If SmtpWizardUC1.Connect(serverp, port, username, password) Then
+        If SmtpWizardUC1.Connect(server, port, username, password) Then
 
             If SmtpWizardUC1.SendMessage(objSMTPMessage) = True Then
 
@@ -174,13 +174,13 @@ ErrorHandler:
         MsgBox(Application.ExecutablePath)
     End Sub
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
-        Dim done As Integer
+        Dim index As Integer
 
         On Error GoTo ErrorHandler
         Dim objSMTPMessage As New SMTPMessage
         Dim TO_email, fromemail As String
         Dim port As Integer
-        Dim serverp As String
+        Dim server As String
 
         If MessageBox.Show("Are you sure you want to email all these files?", "Confirm email", MessageBoxButtons.OKCancel) = DialogResult.OK Then
 
@@ -188,7 +188,7 @@ ErrorHandler:
             fromemail = Form2.RichTextBox6.Text
             Dim username As String = Form2.RichTextBox_username.Text
             Dim password As String = Form2.RichTextBox13.Text
-            serverp = Form2.RichTextBox_server.Text
+            server = Form2.RichTextBox_server.Text
             port = Val(Form2.RichTextBox_port.Text)
 
             If cbo_priority.Text = "Normal" Then
@@ -207,7 +207,7 @@ ErrorHandler:
                 Exit Sub
             End If
 
-            If username = "" Or password = "" Or serverp = "" Or port = 0 Then
+            If username = "" Or password = "" Or server = "" Or port = 0 Then
                 MsgBox("Some server settings are missing. Please enter the correct details in Tools > Settings - Email tab")
                 Exit Sub
             End If
@@ -228,13 +228,13 @@ ErrorHandler:
             End If
 
 
-            For done = 0 To lbx_display2.Items.Count - 1
+            For index = 0 To lbx_display2.Items.Count - 1
                 objSMTPMessage.Attachments.Clear()
-                objSMTPMessage.Attachments.Add(lbx_display2.Items(done))
+                objSMTPMessage.Attachments.Add(lbx_display2.Items(index))
 
-                If SmtpWizardUC1.Connect(serverp, port, username, password) Then
+                If SmtpWizardUC1.Connect(server, port, username, password) Then
                     If SmtpWizardUC1.SendMessage(objSMTPMessage) = True Then
-                        lbx_display.Items.Add(lbx_display2.Items(done) + " successfully sent to " + TO_email)
+                        lbx_display.Items.Add(lbx_display2.Items(index) + " successfully sent to " + TO_email)
 
                         lbx_display.TopIndex = lbx_display.Items.Count - 1
                         SmtpWizardUC1.Disconnect()
@@ -396,7 +396,7 @@ ErrorHandler:
     End Sub
     Private Sub lbx_display2_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lbx_display2.MouseDoubleClick
 
-        On Error GoTo textfilerTS
+        On Error GoTo ErrorHandler
 
         If Microsoft.VisualBasic.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3) = "wav" Then
             AxetPlay2.DeviceActive = False
@@ -431,7 +431,7 @@ ErrorHandler:
         End If
 
         Exit Sub
-textfilerTS:
+ErrorHandler:
 
         lbx_display.Items.Add(Err.Description)
         lbx_display.TopIndex = lbx_display.Items.Count - 1

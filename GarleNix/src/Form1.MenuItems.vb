@@ -213,16 +213,16 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim objMessage As New ZalviTix.SMTPWizard.SMTPMessage
-        Dim Frompath As String
-        Dim TOPATH As String
+        Dim FromAddress As String
+        Dim ToAddress As String
 
-        TOPATH = Form2.RichTextBox2.Text
+        ToAddress = Form2.RichTextBox2.Text
         ' Stops before any server settings are read when recipient 2 is not set.
-        If TOPATH = "" Then
+        If ToAddress = "" Then
             MsgBox("Recipient 2 not set. Select in Tools > Settings - Email Tab", MsgBoxStyle.Information)
             Exit Sub
         End If
-        Frompath = Form2.RichTextBox6.Text
+        FromAddress = Form2.RichTextBox6.Text
 
         Dim PassWord As String
         Dim Server As String
@@ -256,8 +256,8 @@ ErrorHandler:
         Else
             objMessage.ReturnReceiptRequested = False
         End If
-        objMessage.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(Frompath)
-        objMessage.TO = ZalviTix.SMTPWizard.SMTPMessageRecipients.Parse(TOPATH)
+        objMessage.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(FromAddress)
+        objMessage.TO = ZalviTix.SMTPWizard.SMTPMessageRecipients.Parse(ToAddress)
 
         objMessage.Subject = "Dictation Studio File Attached"
         ' The attachment is whatever path the status label shows, which is the file last opened.
@@ -280,7 +280,7 @@ ErrorHandler:
             If SmtpWizardUC1.SendMessage(objMessage) Then
                 MessageBox.Show("Dictation file successfully sent!")
                 SmtpWizardUC1.Disconnect()
-                lbx_display.Items.Add("Dictation file successfully sent to " & TOPATH)
+                lbx_display.Items.Add("Dictation file successfully sent to " & ToAddress)
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
             Else
                 SmtpWizardUC1.Disconnect()
@@ -338,16 +338,16 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim objMessage As New ZalviTix.SMTPWizard.SMTPMessage
-        Dim Frompath As String
-        Dim TOPATH As String
+        Dim FromAddress As String
+        Dim ToAddress As String
 
-        TOPATH = Form2.RichTextBox3.Text
+        ToAddress = Form2.RichTextBox3.Text
         ' Stops before any server settings are read when recipient 3 is not set.
-        If TOPATH = "" Then
+        If ToAddress = "" Then
             MsgBox("Recipient 3 not set. Select in Tools > Settings - Email Tab", MsgBoxStyle.Information)
             Exit Sub
         End If
-        Frompath = Form2.RichTextBox6.Text
+        FromAddress = Form2.RichTextBox6.Text
 
         Dim PassWord As String
         Dim Server As String
@@ -376,8 +376,8 @@ ErrorHandler:
             objMessage.ReturnReceiptRequested = False
         End If
         ' From uses the sender set in the e-mail settings; To is recipient 3.
-        objMessage.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(Frompath)
-        objMessage.TO = ZalviTix.SMTPWizard.SMTPMessageRecipients.Parse(TOPATH)
+        objMessage.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(FromAddress)
+        objMessage.TO = ZalviTix.SMTPWizard.SMTPMessageRecipients.Parse(ToAddress)
 
         objMessage.Subject = "Dictation Studio File Attached"
         objMessage.Attachments.Add(ToolStripStatusLabel1.Text)
@@ -398,7 +398,7 @@ ErrorHandler:
             If SmtpWizardUC1.SendMessage(objMessage) Then
                 MessageBox.Show("Dictation file successfully sent!")
                 SmtpWizardUC1.Disconnect()
-                lbx_display.Items.Add("Dictation file successfully sent to " & TOPATH)
+                lbx_display.Items.Add("Dictation file successfully sent to " & ToAddress)
                 lbx_display.TopIndex = lbx_display.Items.Count - 1
             Else
                 SmtpWizardUC1.Disconnect()
@@ -443,16 +443,16 @@ ErrorHandler:
         Button4_Click_1(100, e)
     End Sub
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
-        Dim x As Integer
+        Dim switched As Integer
 
-        x = 0
-        ' The flag x stops the second block from undoing the first on the same click. For example,
-        ' if DISPLAY is False, the first block sets DISPLAY to True and x to 1, so the second
-        ' block is skipped. Each click therefore flips the mode exactly once.
+        switched = 0
+        ' The flag switched stops the second block from undoing the first on the same click. For
+        ' example, if DISPLAY is False, the first block sets DISPLAY to True and switched to 1, so
+        ' the second block is skipped. Each click therefore flips the mode exactly once.
         If DISPLAY = False Then
             ToolStripButton6.Image = My.Resources.headphone1
             DISPLAY = True
-            x = 1
+            switched = 1
             ' Switching to playback keys: the record keys are cleared before F3 and F7 are given
             ' to the playback items, so neither key is bound to two items at once.
             RecordToolStripMenuItem.ShortcutKeys = Keys.None
@@ -462,9 +462,9 @@ ErrorHandler:
             SkipforwardToolStripMenuItem.ShortcutKeys = Keys.F3
         End If
 
-        If DISPLAY = True And x = 0 Then
+        If DISPLAY = True And switched = 0 Then
             ToolStripButton6.Image = My.Resources.MIC1
-            x = 0
+            switched = 0
 
             DISPLAY = False
             ' Switching to record keys: the playback keys are cleared first, then F3 goes to

@@ -306,8 +306,7 @@ ErrorHandler:
 
         mailfrom = Form2.RichTextBox6.Text
 
-        Dim _
-        Server As String
+        Dim Server As String
         Dim Port As Integer
         Dim Password As String
         Dim Username As String
@@ -676,9 +675,9 @@ ErrorHandler:
 
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
 
-        Dim lalala As String = "keys"
-        lalala = lalala + Chr(e.KeyChar.ToString)
-        lbx_display.Items.Add(lalala)
+        Dim pressed As String = "keys"
+        pressed = pressed + Chr(e.KeyChar.ToString)
+        lbx_display.Items.Add(pressed)
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick

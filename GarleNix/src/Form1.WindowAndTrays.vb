@@ -234,8 +234,8 @@ ERR_Handler:
 
             Exit Sub
         End If
-        Dim HOWTOEMAILBODY As String
-        HOWTOEMAILBODY = Form2.RichTextBox6.Text
+        Dim FROMADDRESS As String
+        FROMADDRESS = Form2.RichTextBox6.Text
 
         Dim SMTP_USERNAME As String
         Dim PASSWORD As String
@@ -260,7 +260,7 @@ ERR_Handler:
         If chk_receipt.Checked = True Then msg.ReturnReceiptRequested = True
         If chk_receipt.Checked = False Then msg.ReturnReceiptRequested = False
         'set sender and recipent of email
-        msg.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(HOWTOEMAILBODY)
+        msg.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(FROMADDRESS)
         msg.TO = ZalviTix.SMTPWizard.SMTPMessageRecipients.Parse(EmailAddress)
         msg.Subject = "Dictation Studio File Attached"
 
@@ -321,8 +321,8 @@ ERR_handler:
 
             Exit Sub
         End If
-        Dim HOWTOEMAILBODY As String
-        HOWTOEMAILBODY = Form2.RichTextBox6.Text
+        Dim FROMADDRESS As String
+        FROMADDRESS = Form2.RichTextBox6.Text
 
         Dim SMTP_USERNAME As String
         Dim PASSWORD As String
@@ -343,7 +343,7 @@ ERR_handler:
         End If
 
         'set sender and recipent of email
-        msg.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(HOWTOEMAILBODY)
+        msg.From = ZalviTix.SMTPWizard.SMTPMessageRecipient.Parse(FROMADDRESS)
         msg.TO = ZalviTix.SMTPWizard.SMTPMessageRecipients.Parse(EmailAddress)
         msg.Subject = "Dictation Studio File Attached"
 
