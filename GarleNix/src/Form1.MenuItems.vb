@@ -537,7 +537,7 @@ ErrorHandler:
 
         AxetPlay2.SourceFileName = OpenFileDialog1.FileName
         ToolStripStatusLabel1.Text = OpenFileDialog1.FileName
-        lbx_display.Items.Add(CStr(Date.Now) & ": dictation file opened: " & OpenFileDialog1.FileName)
+        lbx_display.Items.Add(Date.Now & ": dictation file opened: " & OpenFileDialog1.FileName)
         lbx_display.TopIndex = lbx_display.Items.Count - 1
         lbl_time.Text = "N/A"
         lbl_recordingformat.Text = "Recording: " & AxetRecord2.SourceFormatName
