@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Text.Encoding
 Imports System.Runtime.InteropServices
 Imports System.Security.Cryptography
-Imports CryptographyLib
+Imports DrasaRel.CryptographyLib
 Imports ZalviTix.SMTPWizard
 Imports GarleNix.PVSE_TeleTact_Priv
 Imports Microsoft.VisualBasic.FileIO

@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.IO
 Imports System.IO.File
 Imports System.Text.Encoding
-Imports CryptographyLib
+Imports DrasaRel.CryptographyLib
 Imports System.Security.Cryptography
 Imports ZalviTix
 Partial Public Class Form1

@@ -4,7 +4,7 @@ Imports System.Threading.Thread
 Imports System.Runtime.InteropServices
 Imports System.Runtime.InteropServices.Marshal
 Imports cyraTia
-Imports CryptographyLib
+Imports DrasaRel.CryptographyLib
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
