@@ -519,14 +519,15 @@ ERR_Handler:
             On Error GoTo ERR_Handler
             ' With no row selected, SelectedIndex is -1 and the lookup throws, which lands in the
             ' handler below.
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "wav" Then AxetPlay2.DeviceActive = False : Form4.Show()
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "txt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "doc" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "odt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "rtf" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "ppt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "xls" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
-            If LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3)) = "dsf" Then MsgBox("This is a protected, encrypted file. You need to decrypt to open.", MsgBoxStyle.Information)
+            Dim extension As String = LCase(Strings.Right(lbx_display2.Items(lbx_display2.SelectedIndex), 3))
+            If extension = "wav" Then AxetPlay2.DeviceActive = False : Form4.Show()
+            If extension = "txt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If extension = "doc" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If extension = "odt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If extension = "rtf" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If extension = "ppt" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If extension = "xls" Then System.Diagnostics.Process.Start(lbx_display2.Items(lbx_display2.SelectedIndex))
+            If extension = "dsf" Then MsgBox("This is a protected, encrypted file. You need to decrypt to open.", MsgBoxStyle.Information)
         End If
         If e.ClickedItem.Text = "Delete (remove from list)" Then
             RemovefromlistToolStripMenuItem_Click(100, e)
